@@ -20,4 +20,17 @@ Public Class Dichiarazioni
         DBDocfa.Password = LicenseManager.ProductSettings.Current.GetProductInfo(LicenseManager.ProductInfo.ProductType.Docfa).DatabasePassword
     End Sub
 
+    Public Class CAT_PlanimetrieImport
+        Public Const _TableName As String = "CAT_PlanimetrieImport"
+        Public Const _IDImport As String = "IDImport"
+        Public Const _DataImportazione As String = "DataImportazione"
+        Public Const _NumeroRighe As String = "NumeroRighe"
+    End Class
+
+    Public Class CAT_Planimetrie
+        Public Const _TableName As String = "CAT_Planimetrie"
+        Public Const _IDPlanimetria As String = "IDPlanimetria"
+        Public Const _fIDImport As String = "fIDImport"
+    End Class
+
 End Class

@@ -516,24 +516,24 @@ Partial Public Class frmEsploraTarsu
 
         Dim tIDImport As String
         Dim tFlusso As String
-        Dim tCodiceComune As String
-        Dim tSezioneUrbana As String
+        Dim tSezione As String
         Dim tFoglio As String
         Dim tNumero As String
         Dim tDenominatore As String
         Dim tSubalterno As String
         Dim tIndirizzo As String
-        Dim tLocalita As String
-        Dim tCodiceFiscale As String
-        Dim tSesso As String
-        Dim lFiltroDataNascita As Boolean
-        Dim tDataNascita As String
-        Dim tDenominazioneSoggetto As String
-        Dim tNomeSoggetto As String
-        Dim tSoggettiFlusso As String
-        Dim tSoggettiIDImport As String
+        Dim tSuperficieDa As String
+        Dim tSuperficieA As String
+        Dim tSuperficieTaresDa As String
+        Dim tSuperficieTaresA As String
+        Dim lSupCatastaleVuota As Boolean
+        Dim lSupTaresVuota As Boolean
+        Dim lRimuoviDoppioni As Boolean
+        Dim iIncrociaDocfa As Integer
+        Dim iIncrociaPlanimetria As Integer
+        Dim tDiffMagg80Perc As String
+        Dim tRaggruppamento As String
         Dim tCategoria As String
-        Dim lCalcolaSuperfici As Boolean
 
         ' Only the reads of form controls happen inside the lambda passed to Fn.EseguiThreadForm;
         ' the query below runs after it returns, in DoWork, so no control is touched there.
@@ -541,49 +541,41 @@ Partial Public Class frmEsploraTarsu
 
                                     tIDImport = Fn.ComboOttieniValore(cmbFiltroFabbricatiBancaDati)
 
-                                    ' Only these three values of cod_comune turn on the surface
-                                    ' calculation in the query; any other value, including an
-                                    ' empty one, leaves it False.
-                                    Select Case cod_comune
-                                        Case "B202", "C262", "F743"
-                                            lCalcolaSuperfici = True
-                                        Case Else
-                                            lCalcolaSuperfici = False
-                                    End Select
-
                                     tFlusso = txtFiltroFabbricatiFlusso.Text.Trim
-                                    tCodiceComune = txtFiltroCodiceComune.Text.Trim
-                                    tSezioneUrbana = txtFiltroSezioneUrbana.Text.Trim
+                                    tSezione = txtFiltroSezione.Text.Trim
                                     tFoglio = txtFiltroFoglio.Text.Trim
                                     tNumero = txtFiltroNumero.Text.Trim
                                     tDenominatore = txtFiltroDenominatore.Text.Trim
                                     tSubalterno = txtFiltroSubalterno.Text.Trim
+                                    tSuperficieDa = txtFiltroSuperficieDa.Text.Trim
+                                    tSuperficieA = txtFiltroSuperficieA.Text.Trim
+                                    tSuperficieTaresDa = txtFiltroSuperficieTaresDa.Text.Trim
+                                    tSuperficieTaresA = txtFiltroSuperficieTaresA.Text.Trim
                                     ' From here on the filters are passed untrimmed, unlike the
                                     ' cadastral ones above, so leading or trailing spaces reach
                                     ' the query as typed.
-                                    tIndirizzo = txtFiltroFabbricatoIndirizzo.Text
-                                    tLocalita = txtFiltroFabbricatoLocalita.Text
-                                    tCodiceFiscale = txtFiltroFabbricatiCodiceFiscale.Text
-                                    tSesso = txtFiltroFabbricatiSesso.Text
-                                    ' The literal "../../...." counts as no date, the same as an
-                                    ' empty box, so the birth-date filter is applied only when
-                                    ' something else has been typed.
-                                    lFiltroDataNascita = (txtFiltroFabbricatiDataNascita.Text <> "" And txtFiltroFabbricatiDataNascita.Text <> "../../....")
-                                    tDataNascita = txtFiltroFabbricatiDataNascita.Text
-                                    tDenominazioneSoggetto = txtFiltroFabbricatiDenominazioneSoggetto.Text
-                                    tNomeSoggetto = txtFiltroFabbricatiNomeSoggetto.Text
-                                    tSoggettiFlusso = txtFiltroFabbricatiSoggettiFlusso.Text
-                                    tSoggettiIDImport = Fn.ComboOttieniValore(cmbFiltroFabbricatiSoggettiBancaDati)
-                                    tCategoria = Fn.ComboOttieniValore(cmbFiltroFabbricatiCategoria)
+                                    tIndirizzo = txtFiltroIndirizzo.Text
+                                    lSupCatastaleVuota = chkFiltroSupCatastaleVuota.Checked
+                                    lSupTaresVuota = chkFiltroSupTaresVuota.Checked
+                                    lRimuoviDoppioni = chkRimuoviDoppioni.Checked
+                                    ' The list position is the code FabbricatoRicerca expects:
+                                    ' 0 any, 1 only 'S', 2 not 'S'.
+                                    iIncrociaDocfa = cmbFiltroIncrociaDocfa.SelectedIndex
+                                    iIncrociaPlanimetria = cmbFiltroIncrociaPlanimetrie.SelectedIndex
+                                    ' This combo holds plain texts ('', 'S', 'N'), not ElementoLista
+                                    ' items, so its text is the value.
+                                    tDiffMagg80Perc = cmbFiltroDiffMagg80Perc.Text
+                                    tRaggruppamento = Fn.ComboOttieniValore(cmbFiltroRaggruppamentiCategoria)
+                                    tCategoria = Fn.ComboOttieniValore(cmbFiltroCategoria)
 
                                 End Sub)
 
         ' The query runs on the worker thread after all filter values have been copied into
         ' locals, so the form can keep repainting while it runs.
-        Dim dTableFabbricati As DataTable = mgrEsplora.FabbricatoRicerca(tIDImport, tFlusso, tCodiceComune, tSezioneUrbana, tFoglio, tNumero, tDenominatore, tSubalterno, _
-                            tIndirizzo, tLocalita, _
-                            tCodiceFiscale, tSesso, lFiltroDataNascita, tDataNascita, _
-                            tDenominazioneSoggetto, tNomeSoggetto, tSoggettiFlusso, tSoggettiIDImport, tCategoria, lCalcolaSuperfici)
+        Dim dTableFabbricati As DataTable = mgrEsplora.FabbricatoRicerca(tSezione, tFoglio, tNumero, tDenominatore, tSubalterno, _
+                            tIndirizzo, tSuperficieDa, tSuperficieA, tCategoria, tRaggruppamento, tFlusso, _
+                            lRimuoviDoppioni, lSupCatastaleVuota, iIncrociaDocfa, iIncrociaPlanimetria, _
+                            tSuperficieTaresDa, tSuperficieTaresA, lSupTaresVuota, tIDImport, tDiffMagg80Perc)
 
         e.Result = dTableFabbricati
 
