@@ -431,9 +431,9 @@ Partial Class frmEsploraTarsu
         Me.Label8.AutoSize = True
         Me.Label8.Location = New System.Drawing.Point(8, 66)
         Me.Label8.Name = "Label8"
-        Me.Label8.Size = New System.Drawing.Size(110, 13)
+        Me.Label8.Size = New System.Drawing.Size(64, 13)
         Me.Label8.TabIndex = 21
-        Me.Label8.Text = "Sup. catastale da"
+        Me.Label8.Text = "Sup. cat. da"
         '
         'txtFiltroSuperficieDa
         '
@@ -445,7 +445,7 @@ Partial Class frmEsploraTarsu
         'Label9
         '
         Me.Label9.AutoSize = True
-        Me.Label9.Location = New System.Drawing.Point(74, 66)
+        Me.Label9.Location = New System.Drawing.Point(76, 66)
         Me.Label9.Name = "Label9"
         Me.Label9.Size = New System.Drawing.Size(13, 13)
         Me.Label9.TabIndex = 23
@@ -453,7 +453,7 @@ Partial Class frmEsploraTarsu
         '
         'txtFiltroSuperficieA
         '
-        Me.txtFiltroSuperficieA.Location = New System.Drawing.Point(74, 82)
+        Me.txtFiltroSuperficieA.Location = New System.Drawing.Point(76, 82)
         Me.txtFiltroSuperficieA.Name = "txtFiltroSuperficieA"
         Me.txtFiltroSuperficieA.Size = New System.Drawing.Size(60, 20)
         Me.txtFiltroSuperficieA.TabIndex = 24
@@ -461,7 +461,7 @@ Partial Class frmEsploraTarsu
         'chkFiltroSupCatastaleVuota
         '
         Me.chkFiltroSupCatastaleVuota.AutoSize = True
-        Me.chkFiltroSupCatastaleVuota.Location = New System.Drawing.Point(140, 84)
+        Me.chkFiltroSupCatastaleVuota.Location = New System.Drawing.Point(142, 84)
         Me.chkFiltroSupCatastaleVuota.Name = "chkFiltroSupCatastaleVuota"
         Me.chkFiltroSupCatastaleVuota.Size = New System.Drawing.Size(104, 17)
         Me.chkFiltroSupCatastaleVuota.TabIndex = 25
@@ -471,7 +471,7 @@ Partial Class frmEsploraTarsu
         'Label30
         '
         Me.Label30.AutoSize = True
-        Me.Label30.Location = New System.Drawing.Point(252, 66)
+        Me.Label30.Location = New System.Drawing.Point(264, 66)
         Me.Label30.Name = "Label30"
         Me.Label30.Size = New System.Drawing.Size(79, 13)
         Me.Label30.TabIndex = 26
@@ -479,7 +479,7 @@ Partial Class frmEsploraTarsu
         '
         'txtFiltroSuperficieTaresDa
         '
-        Me.txtFiltroSuperficieTaresDa.Location = New System.Drawing.Point(252, 82)
+        Me.txtFiltroSuperficieTaresDa.Location = New System.Drawing.Point(264, 82)
         Me.txtFiltroSuperficieTaresDa.Name = "txtFiltroSuperficieTaresDa"
         Me.txtFiltroSuperficieTaresDa.Size = New System.Drawing.Size(60, 20)
         Me.txtFiltroSuperficieTaresDa.TabIndex = 27
@@ -487,7 +487,7 @@ Partial Class frmEsploraTarsu
         'Label31
         '
         Me.Label31.AutoSize = True
-        Me.Label31.Location = New System.Drawing.Point(318, 66)
+        Me.Label31.Location = New System.Drawing.Point(350, 66)
         Me.Label31.Name = "Label31"
         Me.Label31.Size = New System.Drawing.Size(13, 13)
         Me.Label31.TabIndex = 28
@@ -495,7 +495,7 @@ Partial Class frmEsploraTarsu
         '
         'txtFiltroSuperficieTaresA
         '
-        Me.txtFiltroSuperficieTaresA.Location = New System.Drawing.Point(318, 82)
+        Me.txtFiltroSuperficieTaresA.Location = New System.Drawing.Point(350, 82)
         Me.txtFiltroSuperficieTaresA.Name = "txtFiltroSuperficieTaresA"
         Me.txtFiltroSuperficieTaresA.Size = New System.Drawing.Size(60, 20)
         Me.txtFiltroSuperficieTaresA.TabIndex = 29
@@ -503,7 +503,7 @@ Partial Class frmEsploraTarsu
         'chkFiltroSupTaresVuota
         '
         Me.chkFiltroSupTaresVuota.AutoSize = True
-        Me.chkFiltroSupTaresVuota.Location = New System.Drawing.Point(384, 84)
+        Me.chkFiltroSupTaresVuota.Location = New System.Drawing.Point(416, 84)
         Me.chkFiltroSupTaresVuota.Name = "chkFiltroSupTaresVuota"
         Me.chkFiltroSupTaresVuota.Size = New System.Drawing.Size(112, 17)
         Me.chkFiltroSupTaresVuota.TabIndex = 30
@@ -513,7 +513,7 @@ Partial Class frmEsploraTarsu
         'Label20
         '
         Me.Label20.AutoSize = True
-        Me.Label20.Location = New System.Drawing.Point(505, 66)
+        Me.Label20.Location = New System.Drawing.Point(548, 66)
         Me.Label20.Name = "Label20"
         Me.Label20.Size = New System.Drawing.Size(81, 13)
         Me.Label20.TabIndex = 31
@@ -524,15 +524,15 @@ Partial Class frmEsploraTarsu
         Me.cmbFiltroIncrociaDocfa.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cmbFiltroIncrociaDocfa.FormattingEnabled = True
         Me.cmbFiltroIncrociaDocfa.Items.AddRange(New Object() {"Tutti", "Solo con DOCFA", "Senza DOCFA"})
-        Me.cmbFiltroIncrociaDocfa.Location = New System.Drawing.Point(505, 82)
+        Me.cmbFiltroIncrociaDocfa.Location = New System.Drawing.Point(548, 82)
         Me.cmbFiltroIncrociaDocfa.Name = "cmbFiltroIncrociaDocfa"
-        Me.cmbFiltroIncrociaDocfa.Size = New System.Drawing.Size(120, 21)
+        Me.cmbFiltroIncrociaDocfa.Size = New System.Drawing.Size(115, 21)
         Me.cmbFiltroIncrociaDocfa.TabIndex = 32
         '
         'Label23
         '
         Me.Label23.AutoSize = True
-        Me.Label23.Location = New System.Drawing.Point(631, 66)
+        Me.Label23.Location = New System.Drawing.Point(669, 66)
         Me.Label23.Name = "Label23"
         Me.Label23.Size = New System.Drawing.Size(103, 13)
         Me.Label23.TabIndex = 33
@@ -543,15 +543,15 @@ Partial Class frmEsploraTarsu
         Me.cmbFiltroIncrociaPlanimetrie.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cmbFiltroIncrociaPlanimetrie.FormattingEnabled = True
         Me.cmbFiltroIncrociaPlanimetrie.Items.AddRange(New Object() {"Tutti", "Solo con planimetria", "Senza planimetria"})
-        Me.cmbFiltroIncrociaPlanimetrie.Location = New System.Drawing.Point(631, 82)
+        Me.cmbFiltroIncrociaPlanimetrie.Location = New System.Drawing.Point(669, 82)
         Me.cmbFiltroIncrociaPlanimetrie.Name = "cmbFiltroIncrociaPlanimetrie"
-        Me.cmbFiltroIncrociaPlanimetrie.Size = New System.Drawing.Size(130, 21)
+        Me.cmbFiltroIncrociaPlanimetrie.Size = New System.Drawing.Size(125, 21)
         Me.cmbFiltroIncrociaPlanimetrie.TabIndex = 34
         '
         'Label37
         '
         Me.Label37.AutoSize = True
-        Me.Label37.Location = New System.Drawing.Point(767, 66)
+        Me.Label37.Location = New System.Drawing.Point(800, 66)
         Me.Label37.Name = "Label37"
         Me.Label37.Size = New System.Drawing.Size(62, 13)
         Me.Label37.TabIndex = 35
@@ -562,9 +562,9 @@ Partial Class frmEsploraTarsu
         Me.cmbFiltroDiffMagg80Perc.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cmbFiltroDiffMagg80Perc.FormattingEnabled = True
         Me.cmbFiltroDiffMagg80Perc.Items.AddRange(New Object() {"", "S", "N"})
-        Me.cmbFiltroDiffMagg80Perc.Location = New System.Drawing.Point(767, 82)
+        Me.cmbFiltroDiffMagg80Perc.Location = New System.Drawing.Point(800, 82)
         Me.cmbFiltroDiffMagg80Perc.Name = "cmbFiltroDiffMagg80Perc"
-        Me.cmbFiltroDiffMagg80Perc.Size = New System.Drawing.Size(60, 21)
+        Me.cmbFiltroDiffMagg80Perc.Size = New System.Drawing.Size(55, 21)
         Me.cmbFiltroDiffMagg80Perc.TabIndex = 36
         '
         'chkRimuoviDoppioni
@@ -572,7 +572,7 @@ Partial Class frmEsploraTarsu
         Me.chkRimuoviDoppioni.AutoSize = True
         Me.chkRimuoviDoppioni.Checked = True
         Me.chkRimuoviDoppioni.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.chkRimuoviDoppioni.Location = New System.Drawing.Point(835, 84)
+        Me.chkRimuoviDoppioni.Location = New System.Drawing.Point(862, 84)
         Me.chkRimuoviDoppioni.Name = "chkRimuoviDoppioni"
         Me.chkRimuoviDoppioni.Size = New System.Drawing.Size(108, 17)
         Me.chkRimuoviDoppioni.TabIndex = 37
@@ -582,9 +582,9 @@ Partial Class frmEsploraTarsu
         'btnFabbricatiCerca
         '
         Me.btnFabbricatiCerca.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.btnFabbricatiCerca.Location = New System.Drawing.Point(960, 76)
+        Me.btnFabbricatiCerca.Location = New System.Drawing.Point(988, 76)
         Me.btnFabbricatiCerca.Name = "btnFabbricatiCerca"
-        Me.btnFabbricatiCerca.Size = New System.Drawing.Size(95, 30)
+        Me.btnFabbricatiCerca.Size = New System.Drawing.Size(80, 30)
         Me.btnFabbricatiCerca.TabIndex = 38
         Me.btnFabbricatiCerca.Text = "CERCA"
         Me.btnFabbricatiCerca.UseVisualStyleBackColor = True
@@ -592,9 +592,9 @@ Partial Class frmEsploraTarsu
         'btnSvuotaFiltriFabbricati
         '
         Me.btnSvuotaFiltriFabbricati.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.btnSvuotaFiltriFabbricati.Location = New System.Drawing.Point(1061, 76)
+        Me.btnSvuotaFiltriFabbricati.Location = New System.Drawing.Point(1074, 76)
         Me.btnSvuotaFiltriFabbricati.Name = "btnSvuotaFiltriFabbricati"
-        Me.btnSvuotaFiltriFabbricati.Size = New System.Drawing.Size(105, 30)
+        Me.btnSvuotaFiltriFabbricati.Size = New System.Drawing.Size(95, 30)
         Me.btnSvuotaFiltriFabbricati.TabIndex = 39
         Me.btnSvuotaFiltriFabbricati.Text = "SVUOTA FILTRI"
         Me.ToolTip1.SetToolTip(Me.btnSvuotaFiltriFabbricati, "Svuota i filtri di ricerca dei fabbricati")
@@ -1025,9 +1025,9 @@ Partial Class frmEsploraTarsu
         'btnSoggettiCerca
         '
         Me.btnSoggettiCerca.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.btnSoggettiCerca.Location = New System.Drawing.Point(960, 62)
+        Me.btnSoggettiCerca.Location = New System.Drawing.Point(988, 62)
         Me.btnSoggettiCerca.Name = "btnSoggettiCerca"
-        Me.btnSoggettiCerca.Size = New System.Drawing.Size(95, 30)
+        Me.btnSoggettiCerca.Size = New System.Drawing.Size(80, 30)
         Me.btnSoggettiCerca.TabIndex = 17
         Me.btnSoggettiCerca.Text = "CERCA"
         Me.btnSoggettiCerca.UseVisualStyleBackColor = True
@@ -1035,9 +1035,9 @@ Partial Class frmEsploraTarsu
         'btnSvuotaFiltriSoggetti
         '
         Me.btnSvuotaFiltriSoggetti.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.btnSvuotaFiltriSoggetti.Location = New System.Drawing.Point(1061, 62)
+        Me.btnSvuotaFiltriSoggetti.Location = New System.Drawing.Point(1074, 62)
         Me.btnSvuotaFiltriSoggetti.Name = "btnSvuotaFiltriSoggetti"
-        Me.btnSvuotaFiltriSoggetti.Size = New System.Drawing.Size(105, 30)
+        Me.btnSvuotaFiltriSoggetti.Size = New System.Drawing.Size(95, 30)
         Me.btnSvuotaFiltriSoggetti.TabIndex = 18
         Me.btnSvuotaFiltriSoggetti.Text = "SVUOTA FILTRI"
         Me.ToolTip1.SetToolTip(Me.btnSvuotaFiltriSoggetti, "Svuota i filtri di ricerca dei soggetti")
@@ -1364,7 +1364,6 @@ Partial Class frmEsploraTarsu
         Me.ResumeLayout(False)
 
     End Sub
-
 
     Friend WithEvents tabRicerca As System.Windows.Forms.TabControl
     Friend WithEvents TabPage1 As System.Windows.Forms.TabPage

@@ -152,9 +152,11 @@ Public Class frmMain
     Private Sub frmMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Any close other than a confirmed logout ends the whole application, including Esci from
         ' the File menu.
+        ' Application.Exit raises FormClosing again on every form (Mono does not guard against it), so
+        ' that second round must not call it once more.
         If Disconnetti = True Then
             RisorseGlobali.frmLogIn.Visible = True
-        Else
+        ElseIf e.CloseReason <> CloseReason.ApplicationExitCall Then
             Application.Exit()
         End If
     End Sub

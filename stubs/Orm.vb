@@ -108,7 +108,8 @@ Namespace Orm.Data
                 ElseIf tipi.Count = 0 AndAlso (dichiarato.Contains("REAL") OrElse dichiarato.Contains("DOUB") OrElse dichiarato.Contains("DEC")) Then
                     tipo = GetType(Double)
                 End If
-                Dim nome As String = reader.GetName(i)
+                ' SQLite names a column of a rewritten join "name:n"; Access gives the plain name.
+                Dim nome As String = Text.RegularExpressions.Regex.Replace(reader.GetName(i), ":\d+$", "")
                 Dim n As Integer = 1
                 While table.Columns.Contains(nome)
                     n += 1
