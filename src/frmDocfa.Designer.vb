@@ -80,7 +80,7 @@ Partial Class frmDocfa
         Me.grdDocfa.Name = "grdDocfa"
         Me.grdDocfa.ReadOnly = True
         Me.grdDocfa.RowHeadersVisible = False
-        Me.grdDocfa.RowTemplate.Height = 16
+        Me.grdDocfa.RowTemplate.Height = 20
         Me.grdDocfa.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdDocfa.Size = New System.Drawing.Size(517, 84)
         Me.grdDocfa.TabIndex = 24
@@ -264,7 +264,7 @@ Partial Class frmDocfa
         Me.grdPlanimetrie.Name = "grdPlanimetrie"
         Me.grdPlanimetrie.ReadOnly = True
         Me.grdPlanimetrie.RowHeadersVisible = False
-        Me.grdPlanimetrie.RowTemplate.Height = 16
+        Me.grdPlanimetrie.RowTemplate.Height = 20
         Me.grdPlanimetrie.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdPlanimetrie.Size = New System.Drawing.Size(517, 87)
         Me.grdPlanimetrie.TabIndex = 24
