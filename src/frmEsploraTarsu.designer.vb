@@ -404,6 +404,7 @@ Partial Class frmEsploraTarsu
         'txtFiltroFabbricatiFlusso
         '
         Me.txtFiltroFabbricatiFlusso.Location = New System.Drawing.Point(946, 38)
+        Me.txtFiltroFabbricatiFlusso.Mask = "99999"
         Me.txtFiltroFabbricatiFlusso.Name = "txtFiltroFabbricatiFlusso"
         Me.txtFiltroFabbricatiFlusso.Size = New System.Drawing.Size(60, 20)
         Me.txtFiltroFabbricatiFlusso.TabIndex = 18
@@ -438,6 +439,7 @@ Partial Class frmEsploraTarsu
         'txtFiltroSuperficieDa
         '
         Me.txtFiltroSuperficieDa.Location = New System.Drawing.Point(8, 82)
+        Me.txtFiltroSuperficieDa.Mask = "99999"
         Me.txtFiltroSuperficieDa.Name = "txtFiltroSuperficieDa"
         Me.txtFiltroSuperficieDa.Size = New System.Drawing.Size(60, 20)
         Me.txtFiltroSuperficieDa.TabIndex = 22
@@ -454,6 +456,7 @@ Partial Class frmEsploraTarsu
         'txtFiltroSuperficieA
         '
         Me.txtFiltroSuperficieA.Location = New System.Drawing.Point(76, 82)
+        Me.txtFiltroSuperficieA.Mask = "99999"
         Me.txtFiltroSuperficieA.Name = "txtFiltroSuperficieA"
         Me.txtFiltroSuperficieA.Size = New System.Drawing.Size(60, 20)
         Me.txtFiltroSuperficieA.TabIndex = 24
@@ -480,6 +483,7 @@ Partial Class frmEsploraTarsu
         'txtFiltroSuperficieTaresDa
         '
         Me.txtFiltroSuperficieTaresDa.Location = New System.Drawing.Point(264, 82)
+        Me.txtFiltroSuperficieTaresDa.Mask = "99999"
         Me.txtFiltroSuperficieTaresDa.Name = "txtFiltroSuperficieTaresDa"
         Me.txtFiltroSuperficieTaresDa.Size = New System.Drawing.Size(60, 20)
         Me.txtFiltroSuperficieTaresDa.TabIndex = 27
@@ -496,6 +500,7 @@ Partial Class frmEsploraTarsu
         'txtFiltroSuperficieTaresA
         '
         Me.txtFiltroSuperficieTaresA.Location = New System.Drawing.Point(350, 82)
+        Me.txtFiltroSuperficieTaresA.Mask = "99999"
         Me.txtFiltroSuperficieTaresA.Name = "txtFiltroSuperficieTaresA"
         Me.txtFiltroSuperficieTaresA.Size = New System.Drawing.Size(60, 20)
         Me.txtFiltroSuperficieTaresA.TabIndex = 29

@@ -231,9 +231,11 @@ Public Class frmMain
 
     Private Sub bckComandi_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bckComandi.DoWork
         Dim azi As New LicenseManager.ProductLink.Azione
-        ' Polls the product link every 800 ms for as long as the worker runs.
-        While True
+        ' Polls the product link every 800 ms for as long as the window lives, so that after a logout
+        ' the next login's window alone takes the actions.
+        While Not IsDisposed
             Thread.Sleep(800)
+            If IsDisposed Then Exit While
             LicenseManager.ProductLink.GetAction(azi)
             If azi IsNot Nothing Then
                 ' The action is marked read before it is handled, so one request is dispatched

@@ -22,6 +22,7 @@ Public Class Ambiente
 
     Public Sub New(ParamArray impostazioni As String())
         If Reflection.Assembly.GetEntryAssembly() Is Nothing Then AppDomain.CurrentDomain.ExecuteAssembly(GetType(Ambiente).Assembly.Location)
+        finestre.Clear()
         Directory.CreateDirectory(Cartella)
         Database = NuovoDatabase("LeggiDatiTares.db")
         Dim righe As New List(Of String) From {"NomeDatabase=LeggiDatiTares.db", "PathFile=File", "Ente=Comune di Prova", "CartellaLink=Link"}
@@ -50,6 +51,49 @@ Public Class Ambiente
         Dichiarazioni.DB.ExecQry(sql, dt)
         Return If(dt.Rows.Count = 0, Nothing, dt.Rows(0)(0))
     End Function
+
+    ''' <summary>Every modal window opened during Rispondi, in order: message boxes by their text, the others by their title.</summary>
+    Public Shared ReadOnly finestre As New List(Of String)
+
+    Public Shared ReadOnly Ok As Action(Of Form) = Sub(f) f.DialogResult = DialogResult.OK
+    Public Shared ReadOnly Si As Action(Of Form) = Sub(f) f.DialogResult = DialogResult.Yes
+    Public Shared ReadOnly Annulla As Action(Of Form) = Sub(f) f.DialogResult = DialogResult.Cancel
+
+    ''' <summary>
+    ''' Runs azione while a timer answers the modal windows that it opens, message boxes included: each new one goes
+    ''' to the next of risposte (Annulla when none is left), run after the tick so that it may open windows of its own.
+    ''' Mono's message box keeps its text in the private field msgbox_text. All windows are closed at the end.
+    ''' </summary>
+    Public Shared Sub Rispondi(azione As Action, ParamArray risposte As Action(Of Form)())
+        Dim coda As New Queue(Of Action(Of Form))(risposte), viste As New HashSet(Of Form)
+        Using tmr As New Timer With {.Interval = 50}
+            AddHandler tmr.Tick, Sub()
+                                     For Each frm As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso f.Visible AndAlso viste.Add(f)).ToList
+                                         Dim testo = frm.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                         finestre.Add(If(testo Is Nothing, frm.Text, CStr(testo.GetValue(frm))))
+                                         frm.BeginInvoke(If(coda.Count > 0, coda.Dequeue, Annulla), frm)
+                                     Next
+                                 End Sub
+            tmr.Start()
+            Try
+                azione()
+            Finally
+                For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList
+                    frm.Dispose()
+                Next
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>Pumps the messages, as the running program does, until condizione holds (10 seconds at most).</summary>
+    Public Shared Sub Attendi(condizione As Func(Of Boolean))
+        Dim limite As Date = Date.Now.AddSeconds(10)
+        While Not condizione() AndAlso Date.Now < limite
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        Assert.True(condizione())
+    End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         SqliteConnection.ClearAllPools()

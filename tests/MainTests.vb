@@ -1,51 +1,10 @@
+Imports LeggiDatiTares.Tests.Ambiente
+
 ''' <summary>
 ''' The start and the main window behind the licence check, through the program's own forms: login and logout,
 ''' labels and municipal licences, password change, licence and backup, configuration, update check, about windows, manual.
 ''' </summary>
 Public Class MainTests
-
-    ''' <summary>Every modal window opened during Rispondi, in order: message boxes by their text, the others by their title.</summary>
-    Private ReadOnly finestre As New List(Of String)
-
-    Private Shared ReadOnly Ok As Action(Of Form) = Sub(f) f.DialogResult = DialogResult.OK
-    Private Shared ReadOnly Si As Action(Of Form) = Sub(f) f.DialogResult = DialogResult.Yes
-    Private Shared ReadOnly Annulla As Action(Of Form) = Sub(f) f.DialogResult = DialogResult.Cancel
-
-    ''' <summary>
-    ''' Runs azione while a timer answers the modal windows that it opens, message boxes included: each new one goes
-    ''' to the next of risposte (Annulla when none is left), run after the tick so that it may open windows of its own.
-    ''' Mono's message box keeps its text in the private field msgbox_text. All windows are closed at the end.
-    ''' </summary>
-    Private Sub Rispondi(azione As Action, ParamArray risposte As Action(Of Form)())
-        Dim coda As New Queue(Of Action(Of Form))(risposte), viste As New HashSet(Of Form)
-        Using tmr As New Timer With {.Interval = 50}
-            AddHandler tmr.Tick, Sub()
-                                     For Each frm As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso f.Visible AndAlso viste.Add(f)).ToList
-                                         Dim testo = frm.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                                         finestre.Add(If(testo Is Nothing, frm.Text, CStr(testo.GetValue(frm))))
-                                         frm.BeginInvoke(If(coda.Count > 0, coda.Dequeue, Annulla), frm)
-                                     Next
-                                 End Sub
-            tmr.Start()
-            Try
-                azione()
-            Finally
-                For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList
-                    frm.Dispose()
-                Next
-            End Try
-        End Using
-    End Sub
-
-    ''' <summary>Pumps the messages, as the running program does, until condizione holds (10 seconds at most).</summary>
-    Private Shared Sub Attendi(condizione As Func(Of Boolean))
-        Dim limite As Date = Date.Now.AddSeconds(10)
-        While Not condizione() AndAlso Date.Now < limite
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-        Assert.True(condizione())
-    End Sub
 
     Private Shared Sub Entra(login As frmLogin, password As String)
         login.Show()
