@@ -6,7 +6,7 @@ Public Class frmLogin
     ''' </summary>
     Private Sub btnEntra_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEntra.Click
         Try
-            If txtUsername.Text = "" OrElse txtPassword.Text = "" OrElse Not Sicurezza.ControllaUsername(txtUsername.Text, txtPassword.Text) Then
+            If Not Sicurezza.ControllaUsername(txtUsername.Text, txtPassword.Text) Then
                 MessageBox.Show("Nome utente o password non validi", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 txtPassword.Clear()
                 txtPassword.Focus()

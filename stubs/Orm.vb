@@ -95,7 +95,8 @@ Namespace Orm.Data
             End While
             For i As Integer = 0 To reader.FieldCount - 1
                 Dim dichiarato As String = dichiarati(i)
-                Dim tipi = righe.Select(Function(r) r(i)).Where(Function(v) v IsNot DBNull.Value).Select(Function(v) v.GetType).Distinct.ToList
+                Dim colonna As Integer = i
+                Dim tipi = righe.Select(Function(r) r(colonna)).Where(Function(v) v IsNot DBNull.Value).Select(Function(v) v.GetType).Distinct.ToList
                 Dim tipo As Type = GetType(String)
                 If dichiarato.Contains("DATE") OrElse dichiarato.Contains("TIME") Then
                     tipo = GetType(DateTime)
@@ -109,26 +110,19 @@ Namespace Orm.Data
                     tipo = GetType(Double)
                 End If
                 ' SQLite names a column of a rewritten join "name:n"; Access gives the plain name.
-                Dim nome As String = Text.RegularExpressions.Regex.Replace(reader.GetName(i), ":\d+$", "")
+                Dim base As String = Text.RegularExpressions.Regex.Replace(reader.GetName(i), ":\d+$", "")
+                Dim nome As String = base
                 Dim n As Integer = 1
                 While table.Columns.Contains(nome)
                     n += 1
-                    nome = reader.GetName(i) & n
+                    nome = base & n
                 End While
                 table.Columns.Add(nome, tipo)
             Next
             table.BeginLoadData()
             For Each valori As Object() In righe
                 For i As Integer = 0 To valori.Length - 1
-                    If valori(i) Is DBNull.Value Then Continue For
-                    Dim tipo As Type = table.Columns(i).DataType
-                    If tipo Is GetType(DateTime) Then
-                        valori(i) = If(TypeOf valori(i) Is String, DateTime.Parse(CStr(valori(i)), CultureInfo.InvariantCulture), valori(i))
-                    ElseIf tipo Is GetType(String) AndAlso TypeOf valori(i) Is Double Then
-                        valori(i) = CType(valori(i), Double).ToString(CultureInfo.InvariantCulture)
-                    Else
-                        valori(i) = Convert.ChangeType(valori(i), tipo, CultureInfo.InvariantCulture)
-                    End If
+                    If valori(i) IsNot DBNull.Value Then valori(i) = Convert.ChangeType(valori(i), table.Columns(i).DataType, CultureInfo.InvariantCulture)
                 Next
                 table.Rows.Add(valori)
             Next
