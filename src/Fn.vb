@@ -33,7 +33,7 @@ Public Class Fn
         Dim tb1 As New DataTable
         Dim data As String
 
-        Dichiarazioni.DB.ExecQry("SELECT DATE_FORMAT(NOW(),'%d/%m/%Y %h:%i:%s')", tb1, Nothing, Nothing)
+        Dichiarazioni.DB.ExecQry("SELECT DATE_FORMAT(NOW(),'%d/%m/%Y %H:%i:%s')", tb1, Nothing, Nothing)
         data = tb1.Rows(0)(0).ToString
         Select Case tipo
             Case TipoData.Breve
@@ -136,10 +136,10 @@ Public Class Fn
     Public Shared Sub CopiaRiga(sorg As DataRow, ByRef dest As DataRow)
 
         ' The new row comes from the source's table but is not added to it. ByRef is needed so the
-        ' caller receives the new row, and every value is stored as its string form.
+        ' caller receives the new row, and every value is stored as it is, nulls included.
         dest = sorg.Table.NewRow()
         For i = 0 To sorg.ItemArray.Length - 1
-            dest.Item(i) = sorg(i).ToString
+            dest.Item(i) = sorg(i)
         Next
 
     End Sub
@@ -299,32 +299,33 @@ Public Class Fn
             IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(System.Reflection.Assembly.GetEntryAssembly.Location) & "\Temp\")
         End If
         ' CreateText overwrites any existing file with the same name in the Temp folder.
-        Dim file As IO.StreamWriter = IO.File.CreateText(IO.Path.GetDirectoryName(System.Reflection.Assembly.GetEntryAssembly.Location) & "\Temp\" & nome)
-        file.WriteLine("<html>")
-        file.WriteLine("<head>")
-        file.WriteLine("</head>")
-        file.WriteLine("<body>")
-        file.WriteLine("<h1 align='center'>" & intestazione & "</h1>")
-        file.WriteLine("<table style='font-size:9px;width:740px;' align='center'>")
-        file.WriteLine("<tr>")
-        For Each col As DataGridViewColumn In grd.Columns
-            ' Only visible columns are written, in grid order, so headers and cells line up.
-            If col.Visible Then file.WriteLine("<td><b>" & col.HeaderText & "</b></td>")
-        Next
-        file.WriteLine("</tr>")
-        For Each riga As DataGridViewRow In grd.Rows
+        Using file As IO.StreamWriter = IO.File.CreateText(IO.Path.GetDirectoryName(System.Reflection.Assembly.GetEntryAssembly.Location) & "\Temp\" & nome)
+            file.WriteLine("<html>")
+            file.WriteLine("<head>")
+            file.WriteLine("</head>")
+            file.WriteLine("<body>")
+            file.WriteLine("<h1 align='center'>" & intestazione & "</h1>")
+            file.WriteLine("<table style='font-size:9px;width:740px;' align='center'>")
             file.WriteLine("<tr>")
             For Each col As DataGridViewColumn In grd.Columns
-                If col.Visible Then file.WriteLine("<td>" & riga.Cells(col.Name).Value.ToString & "</td>")
-
+                ' Only visible columns are written, in grid order, so headers and cells line up.
+                If col.Visible Then file.WriteLine("<td><b>" & col.HeaderText & "</b></td>")
             Next
             file.WriteLine("</tr>")
-        Next
-        file.WriteLine("</table>")
-        file.WriteLine("</body>")
-        file.WriteLine("</html>")
+            For Each riga As DataGridViewRow In grd.Rows
+                file.WriteLine("<tr>")
+                For Each col As DataGridViewColumn In grd.Columns
+                    If col.Visible Then file.WriteLine("<td>" & Convert.ToString(riga.Cells(col.Name).Value) & "</td>")
 
-        file.Close()
+                Next
+                file.WriteLine("</tr>")
+            Next
+            file.WriteLine("</table>")
+            file.WriteLine("</body>")
+            file.WriteLine("</html>")
+
+            file.Close()
+        End Using
         Return IO.Path.GetDirectoryName(System.Reflection.Assembly.GetEntryAssembly.Location) & "\Temp\" & nome
 
     End Function

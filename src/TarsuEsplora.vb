@@ -16,402 +16,29 @@ Public Class TarsuEsplora
             IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly().Location) & "\Temp\")
         End If
         '--scrive file html per la stampa
-        Dim file As IO.StreamWriter = IO.File.CreateText(IO.Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly().Location) & "\Temp\riepfabb.html")
-        ' The file name is fixed, so each call overwrites the previous summary in the Temp
-        ' folder next to the entry assembly.
-        file.WriteLine("<html>")
-        file.WriteLine("<head><meta http-equiv='Content-Type' content='text/html;charset=utf-8' /> ")
-        file.WriteLine("<style>")
-        file.WriteLine(".testo{font-size:13px;width:720px;}")
-        file.WriteLine("</style>")
-        file.WriteLine("</head>")
-        file.WriteLine("<body>")
-        ' The column names read from riga below must match the aliases in
-        ' FabbricatoOttieniInfo; a missing column makes Item throw.
-        Dim riga As DataRow = FabbricatoOttieniInfo(uiu)
-        Dim tbl As DataTable
-        ' For an unknown building, the file keeps only the opening tags and "" is returned
-        ' instead of the path, so callers must check for an empty result.
-        If riga Is Nothing Then
-            file.Close()
-            Return ""
-        Else
-            file.WriteLine("<table align=""center"" class=""testo"" style=""width:720;"">")
-            file.WriteLine("<tr><td>")
-            file.WriteLine("<div style=""font-size:14px;"" align=""center""><b>RIEPILOGO FABBRICATO</b></div><br><b>-DATI FABBRICATO:</b>")
-            file.WriteLine("<table width=""100%"" class=""testo"">")
-            file.WriteLine("<tr>")
-            file.WriteLine("<td>")
-            file.WriteLine("<b>Cat.</b>")
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine("<b>Descrizione Cat.</b>")
-            file.WriteLine("</td>")
-
-
-            file.WriteLine("<td>")
-            file.WriteLine("<b>Sezione</b>")
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine("<b>Foglio</b>")
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine("<b>Numero</b>")
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine("<b>Subalterno</b>")
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine("<b>Superficie catastale</b>")
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine("<b>Superficie totale TARES</b>")
-            file.WriteLine("</td>")
-
-            file.WriteLine("</tr>")
-
-
-            file.WriteLine("<tr>")
-
-            file.WriteLine("<td>")
-            file.WriteLine(riga.Item("Categoria").ToString)
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine(riga.Item("DescrizioneCategoria").ToString)
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine(riga.Item("SezUrb").ToString)
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine(riga.Item("Foglio").ToString)
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine(riga.Item("Numero").ToString)
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine(riga.Item("Sub").ToString)
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine(riga.Item("Superficie").ToString)
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine(riga.Item("SuperficieTotale").ToString)
-            file.WriteLine("</td>")
-
-            file.WriteLine("</tr>")
-            file.WriteLine("</table>")
-            file.WriteLine("<table class=""testo"">")
-            file.WriteLine("<tr>")
-
-            file.WriteLine("<td>")
-            file.WriteLine("<b>Indirizzo Fabbricato</b>")
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine("<b>Località</b>")
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine("<b>Piano</b>")
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine("<b>Interno</b>")
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine("<b>Scala</b>")
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine("</td>")
-
-            file.WriteLine("</tr>")
-
-            file.WriteLine("<tr>")
-
-            file.WriteLine("<td>")
-            file.WriteLine(riga.Item("IndirizzoFabbricato").ToString)
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine(riga.Item("Localita").ToString)
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine(riga.Item("Piano").ToString)
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine(riga.Item("Interno").ToString)
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine(riga.Item("Scala").ToString)
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine("</td>")
-
-            file.WriteLine("</tr>")
-
-            file.WriteLine("</table>")
-
-            file.WriteLine("<hr align='center' height='1'>")
-            file.WriteLine("<b>-DATI METRICI FABBRICATO:</b><br>")
-            tbl = FabbricatiDatiMetriciRicerca(uiu)
-            file.WriteLine("<table class=""testo"">")
-            file.WriteLine("<tr>")
-            file.WriteLine("<td>")
-            file.WriteLine("<b>Ambiente</b>")
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine("<b>Descrizione ambiente</b>")
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine("<b>Superficie ambiente</b>")
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine("<b>Altezza</b>")
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine("<b>Altezza massima</b>")
-            file.WriteLine("</td>")
-
-            file.WriteLine("</tr>")
-            ' riga is reused as the loop variable here, once the building row has been fully
-            ' written.
-            For Each riga In tbl.Rows
-                file.WriteLine("<tr>")
-
-                file.WriteLine("<td>")
-                file.WriteLine(riga.Item("Ambiente").ToString)
-                file.WriteLine("</td>")
-
-                file.WriteLine("<td>")
-                file.WriteLine(riga.Item("DescrizioneAmbiente").ToString)
-                file.WriteLine("</td>")
-
-                file.WriteLine("<td>")
-                file.WriteLine(riga.Item("SuperficieA").ToString)
-                file.WriteLine("</td>")
-
-                file.WriteLine("<td>")
-                file.WriteLine(riga.Item("Altezza").ToString)
-                file.WriteLine("</td>")
-
-                file.WriteLine("<td>")
-                file.WriteLine(riga.Item("AltezzaMax").ToString)
-                file.WriteLine("</td>")
-
-                file.WriteLine("</tr>")
-
-            Next
-            file.WriteLine("</table>")
-
-            file.WriteLine("<br><b>-SOGGETTI COINTESTATARI:</b><br>")
-            tbl = FabbricatiSoggettiRicerca(uiu)
-            file.WriteLine("<table class=""testo"">")
-            file.WriteLine("<tr>")
-            file.WriteLine("<td>")
-            file.WriteLine("<b>Cod. Fisc</b>")
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine("<b>Cognome o Denominazione</b>")
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine("<b>Nome</b>")
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine("<b>Sesso</b>")
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine("<b>Data Nasc.</b>")
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine("<b>Com. Nasc. o Sede</b>")
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine("<b>Prov. Nasc.</b>")
-            file.WriteLine("</td>")
-
-            file.WriteLine("</tr>")
-            For Each riga In tbl.Rows
-                file.WriteLine("<tr>")
-                file.WriteLine("<td>")
-                file.WriteLine(riga.Item("CF").ToString)
-                file.WriteLine("</td>")
-
-                file.WriteLine("<td>")
-                file.WriteLine(riga.Item("Denominazione").ToString)
-                file.WriteLine("</td>")
-
-                file.WriteLine("<td>")
-                file.WriteLine(riga.Item("Nome").ToString)
-                file.WriteLine("</td>")
-
-                file.WriteLine("<td>")
-                file.WriteLine(riga.Item("Sesso").ToString)
-                file.WriteLine("</td>")
-
-                file.WriteLine("<td>")
-                file.WriteLine(riga.Item("DataNascita").ToString)
-                file.WriteLine("</td>")
-
-                file.WriteLine("<td>")
-                file.WriteLine(riga.Item("comune").ToString)
-                file.WriteLine("</td>")
-
-                file.WriteLine("<td>")
-                file.WriteLine(riga.Item("provincia").ToString)
-                file.WriteLine("</td>")
-                file.WriteLine("</tr>")
-            Next
-            file.WriteLine("</table>")
-
-
-            file.WriteLine("</td></tr>")
-            file.WriteLine("</table>")
-        End If
-
-
-        file.WriteLine("</body>")
-        file.WriteLine("</html>")
-        file.Close()
-        '--ritorna il percorso del file html
-
-        Return IO.Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly().Location) & "\Temp\riepfabb.html"
-
-    End Function
-
-    ''' <summary>
-    ''' Crea il file html per l'anteprima di stampa con il dettaglio del soggetto passato e ne ritorna il percorso
-    ''' </summary>
-    Public Function SoggettoStampaDettaglio(ByVal flagGiuridica As Boolean, ByVal cf As String, ByVal denominazione As String, ByVal nome As String, ByVal sesso As String, ByVal datanasc As String, ByVal com As String) As String
-        '--crea directory se non esiste
-        If IO.Directory.Exists(IO.Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly().Location) & "\Temp\") = False Then
-            IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly().Location) & "\Temp\")
-        End If
-        '--scrive file html per la stampa
-        Dim file As IO.StreamWriter = IO.File.CreateText(IO.Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly().Location) & "\Temp\riepsogg.html")
-        ' The file name is fixed, so riepsogg.html is overwritten on every call.
-        file.WriteLine("<html>")
-        file.WriteLine("<head><meta http-equiv='Content-Type' content='text/html;charset=utf-8' /> ")
-        file.WriteLine("<style>")
-        file.WriteLine(".testo{font-size:13px;width:720px;}")
-        file.WriteLine("</style>")
-        file.WriteLine("</head>")
-        file.WriteLine("<body>")
-        Dim tbl As DataTable
-        Dim riga As DataRow
-        riga = SoggettoDettaglio(cf, denominazione, nome, sesso, datanasc, com)
-        ' Unlike the building summary, an unknown subject still gives a page with an empty
-        ' body, and the path is returned.
-        If riga Is Nothing = False Then
-
-            file.WriteLine("<table align=""center"" class=""testo"" style=""width:720;"">")
-            file.WriteLine("<tr><td>")
-            file.WriteLine("<div style=""font-size:14px;"" align=""center""><b>RIEPILOGO SOGGETTO</b></div><br><b>-DATI SOGGETTO:</b>")
-            tbl = FabbricatiSoggettiRicerca("")
-            file.WriteLine("<table class=""testo"">")
-            file.WriteLine("<tr>")
-            file.WriteLine("<td>")
-            file.WriteLine("<b>Cod. Fisc</b>")
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine("<b>Cognome o Denominazione</b>")
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine("<b>Nome</b>")
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine("<b>Sesso</b>")
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine("<b>Data Nasc.</b>")
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine("<b>Com. Nasc. o Sede</b>")
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine("<b>Prov. Nasc.</b>")
-            file.WriteLine("</td>")
-
-            file.WriteLine("</tr>")
-
-            file.WriteLine("<tr>")
-            file.WriteLine("<td>")
-            file.WriteLine(riga.Item("CF").ToString)
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine(riga.Item("Denominazione").ToString)
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine(riga.Item("Nome").ToString)
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine(riga.Item("Sesso").ToString)
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine(riga.Item("DataNascita").ToString)
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine(riga.Item("comune").ToString)
-            file.WriteLine("</td>")
-
-            file.WriteLine("<td>")
-            file.WriteLine(riga.Item("provincia").ToString)
-            file.WriteLine("</td>")
-            file.WriteLine("</tr>")
-            file.WriteLine("</table>")
-
-            file.WriteLine("<hr align='center' height='1'>")
-
-            ' One block is written per linked building. riga is now the loop variable over
-            ' buildings, which is why the metric rows use rigaMetrici.
-            tbl = SoggettiFabbricatiRicerca(flagGiuridica, cf, denominazione, nome, sesso, datanasc, com)
-            For Each riga In tbl.Rows
-                file.WriteLine("<b>-DATI FABBRICATO:</b><br>")
+        Using file As IO.StreamWriter = IO.File.CreateText(IO.Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly().Location) & "\Temp\riepfabb.html")
+            ' The file name is fixed, so each call overwrites the previous summary in the Temp
+            ' folder next to the entry assembly.
+            file.WriteLine("<html>")
+            file.WriteLine("<head><meta http-equiv='Content-Type' content='text/html;charset=utf-8' /> ")
+            file.WriteLine("<style>")
+            file.WriteLine(".testo{font-size:13px;width:720px;}")
+            file.WriteLine("</style>")
+            file.WriteLine("</head>")
+            file.WriteLine("<body>")
+            ' The column names read from riga below must match the aliases in
+            ' FabbricatoOttieniInfo; a missing column makes Item throw.
+            Dim riga As DataRow = FabbricatoOttieniInfo(uiu)
+            Dim tbl As DataTable
+            ' For an unknown building, the file keeps only the opening tags and "" is returned
+            ' instead of the path, so callers must check for an empty result.
+            If riga Is Nothing Then
+                file.Close()
+                Return ""
+            Else
+                file.WriteLine("<table align=""center"" class=""testo"" style=""width:720;"">")
+                file.WriteLine("<tr><td>")
+                file.WriteLine("<div style=""font-size:14px;"" align=""center""><b>RIEPILOGO FABBRICATO</b></div><br><b>-DATI FABBRICATO:</b>")
                 file.WriteLine("<table width=""100%"" class=""testo"">")
                 file.WriteLine("<tr>")
                 file.WriteLine("<td>")
@@ -421,6 +48,7 @@ Public Class TarsuEsplora
                 file.WriteLine("<td>")
                 file.WriteLine("<b>Descrizione Cat.</b>")
                 file.WriteLine("</td>")
+
 
                 file.WriteLine("<td>")
                 file.WriteLine("<b>Sezione</b>")
@@ -443,7 +71,7 @@ Public Class TarsuEsplora
                 file.WriteLine("</td>")
 
                 file.WriteLine("<td>")
-                file.WriteLine("<b>Superficie Totale TARES</b>")
+                file.WriteLine("<b>Superficie totale TARES</b>")
                 file.WriteLine("</td>")
 
                 file.WriteLine("</tr>")
@@ -482,7 +110,6 @@ Public Class TarsuEsplora
                 file.WriteLine("<td>")
                 file.WriteLine(riga.Item("SuperficieTotale").ToString)
                 file.WriteLine("</td>")
-
 
                 file.WriteLine("</tr>")
                 file.WriteLine("</table>")
@@ -549,10 +176,9 @@ Public Class TarsuEsplora
 
                 file.WriteLine("</table>")
 
-                file.WriteLine("<br><b>-DATI METRICI FABBRICATO:</b><br>")
-                ' Uiu_Id comes from SoggettiFabbricatiRicerca and is the key passed for the
-                ' room data.
-                tbl = FabbricatiDatiMetriciRicerca(riga.Item("Uiu_Id"))
+                file.WriteLine("<hr align='center' height='1'>")
+                file.WriteLine("<b>-DATI METRICI FABBRICATO:</b><br>")
+                tbl = FabbricatiDatiMetriciRicerca(uiu)
                 file.WriteLine("<table class=""testo"">")
                 file.WriteLine("<tr>")
                 file.WriteLine("<td>")
@@ -576,45 +202,421 @@ Public Class TarsuEsplora
                 file.WriteLine("</td>")
 
                 file.WriteLine("</tr>")
-                For Each rigaMetrici As DataRow In tbl.Rows
+                ' riga is reused as the loop variable here, once the building row has been fully
+                ' written.
+                For Each riga In tbl.Rows
                     file.WriteLine("<tr>")
 
                     file.WriteLine("<td>")
-                    file.WriteLine(rigaMetrici.Item("Ambiente").ToString)
+                    file.WriteLine(riga.Item("Ambiente").ToString)
                     file.WriteLine("</td>")
 
                     file.WriteLine("<td>")
-                    file.WriteLine(rigaMetrici.Item("DescrizioneAmbiente").ToString)
+                    file.WriteLine(riga.Item("DescrizioneAmbiente").ToString)
                     file.WriteLine("</td>")
 
                     file.WriteLine("<td>")
-                    file.WriteLine(rigaMetrici.Item("SuperficieA").ToString)
+                    file.WriteLine(riga.Item("SuperficieA").ToString)
                     file.WriteLine("</td>")
 
                     file.WriteLine("<td>")
-                    file.WriteLine(rigaMetrici.Item("Altezza").ToString)
+                    file.WriteLine(riga.Item("Altezza").ToString)
                     file.WriteLine("</td>")
 
                     file.WriteLine("<td>")
-                    file.WriteLine(rigaMetrici.Item("AltezzaMax").ToString)
+                    file.WriteLine(riga.Item("AltezzaMax").ToString)
                     file.WriteLine("</td>")
 
+                    file.WriteLine("</tr>")
+
+                Next
+                file.WriteLine("</table>")
+
+                file.WriteLine("<br><b>-SOGGETTI COINTESTATARI:</b><br>")
+                tbl = FabbricatiSoggettiRicerca(uiu)
+                file.WriteLine("<table class=""testo"">")
+                file.WriteLine("<tr>")
+                file.WriteLine("<td>")
+                file.WriteLine("<b>Cod. Fisc</b>")
+                file.WriteLine("</td>")
+
+                file.WriteLine("<td>")
+                file.WriteLine("<b>Cognome o Denominazione</b>")
+                file.WriteLine("</td>")
+
+                file.WriteLine("<td>")
+                file.WriteLine("<b>Nome</b>")
+                file.WriteLine("</td>")
+
+                file.WriteLine("<td>")
+                file.WriteLine("<b>Sesso</b>")
+                file.WriteLine("</td>")
+
+                file.WriteLine("<td>")
+                file.WriteLine("<b>Data Nasc.</b>")
+                file.WriteLine("</td>")
+
+                file.WriteLine("<td>")
+                file.WriteLine("<b>Com. Nasc. o Sede</b>")
+                file.WriteLine("</td>")
+
+                file.WriteLine("<td>")
+                file.WriteLine("<b>Prov. Nasc.</b>")
+                file.WriteLine("</td>")
+
+                file.WriteLine("</tr>")
+                For Each riga In tbl.Rows
+                    file.WriteLine("<tr>")
+                    file.WriteLine("<td>")
+                    file.WriteLine(riga.Item("CF").ToString)
+                    file.WriteLine("</td>")
+
+                    file.WriteLine("<td>")
+                    file.WriteLine(riga.Item("Denominazione").ToString)
+                    file.WriteLine("</td>")
+
+                    file.WriteLine("<td>")
+                    file.WriteLine(riga.Item("Nome").ToString)
+                    file.WriteLine("</td>")
+
+                    file.WriteLine("<td>")
+                    file.WriteLine(riga.Item("Sesso").ToString)
+                    file.WriteLine("</td>")
+
+                    file.WriteLine("<td>")
+                    file.WriteLine(riga.Item("DataNascita").ToString)
+                    file.WriteLine("</td>")
+
+                    file.WriteLine("<td>")
+                    file.WriteLine(riga.Item("comune").ToString)
+                    file.WriteLine("</td>")
+
+                    file.WriteLine("<td>")
+                    file.WriteLine(riga.Item("provincia").ToString)
+                    file.WriteLine("</td>")
                     file.WriteLine("</tr>")
                 Next
                 file.WriteLine("</table>")
 
-                file.WriteLine("<hr align='center' height='1'>")
-            Next
+
+                file.WriteLine("</td></tr>")
+                file.WriteLine("</table>")
+            End If
 
 
-            file.WriteLine("</td></tr>")
-            file.WriteLine("</table>")
+            file.WriteLine("</body>")
+            file.WriteLine("</html>")
+            file.Close()
+        End Using
+        '--ritorna il percorso del file html
 
+        Return IO.Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly().Location) & "\Temp\riepfabb.html"
+
+    End Function
+
+    ''' <summary>
+    ''' Crea il file html per l'anteprima di stampa con il dettaglio del soggetto passato e ne ritorna il percorso
+    ''' </summary>
+    Public Function SoggettoStampaDettaglio(ByVal flagGiuridica As Boolean, ByVal cf As String, ByVal denominazione As String, ByVal nome As String, ByVal sesso As String, ByVal datanasc As String, ByVal com As String) As String
+        '--crea directory se non esiste
+        If IO.Directory.Exists(IO.Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly().Location) & "\Temp\") = False Then
+            IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly().Location) & "\Temp\")
         End If
+        '--scrive file html per la stampa
+        Using file As IO.StreamWriter = IO.File.CreateText(IO.Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly().Location) & "\Temp\riepsogg.html")
+            ' The file name is fixed, so riepsogg.html is overwritten on every call.
+            file.WriteLine("<html>")
+            file.WriteLine("<head><meta http-equiv='Content-Type' content='text/html;charset=utf-8' /> ")
+            file.WriteLine("<style>")
+            file.WriteLine(".testo{font-size:13px;width:720px;}")
+            file.WriteLine("</style>")
+            file.WriteLine("</head>")
+            file.WriteLine("<body>")
+            Dim tbl As DataTable
+            Dim riga As DataRow
+            riga = SoggettoDettaglio(cf, denominazione, nome, sesso, datanasc, com)
+            ' Unlike the building summary, an unknown subject still gives a page with an empty
+            ' body, and the path is returned.
+            If riga Is Nothing = False Then
 
-        file.WriteLine("</body>")
-        file.WriteLine("</html>")
-        file.Close()
+                file.WriteLine("<table align=""center"" class=""testo"" style=""width:720;"">")
+                file.WriteLine("<tr><td>")
+                file.WriteLine("<div style=""font-size:14px;"" align=""center""><b>RIEPILOGO SOGGETTO</b></div><br><b>-DATI SOGGETTO:</b>")
+                tbl = FabbricatiSoggettiRicerca("")
+                file.WriteLine("<table class=""testo"">")
+                file.WriteLine("<tr>")
+                file.WriteLine("<td>")
+                file.WriteLine("<b>Cod. Fisc</b>")
+                file.WriteLine("</td>")
+
+                file.WriteLine("<td>")
+                file.WriteLine("<b>Cognome o Denominazione</b>")
+                file.WriteLine("</td>")
+
+                file.WriteLine("<td>")
+                file.WriteLine("<b>Nome</b>")
+                file.WriteLine("</td>")
+
+                file.WriteLine("<td>")
+                file.WriteLine("<b>Sesso</b>")
+                file.WriteLine("</td>")
+
+                file.WriteLine("<td>")
+                file.WriteLine("<b>Data Nasc.</b>")
+                file.WriteLine("</td>")
+
+                file.WriteLine("<td>")
+                file.WriteLine("<b>Com. Nasc. o Sede</b>")
+                file.WriteLine("</td>")
+
+                file.WriteLine("<td>")
+                file.WriteLine("<b>Prov. Nasc.</b>")
+                file.WriteLine("</td>")
+
+                file.WriteLine("</tr>")
+
+                file.WriteLine("<tr>")
+                file.WriteLine("<td>")
+                file.WriteLine(riga.Item("CF").ToString)
+                file.WriteLine("</td>")
+
+                file.WriteLine("<td>")
+                file.WriteLine(riga.Item("Denominazione").ToString)
+                file.WriteLine("</td>")
+
+                file.WriteLine("<td>")
+                file.WriteLine(riga.Item("Nome").ToString)
+                file.WriteLine("</td>")
+
+                file.WriteLine("<td>")
+                file.WriteLine(riga.Item("Sesso").ToString)
+                file.WriteLine("</td>")
+
+                file.WriteLine("<td>")
+                file.WriteLine(riga.Item("DataNascita").ToString)
+                file.WriteLine("</td>")
+
+                file.WriteLine("<td>")
+                file.WriteLine(riga.Item("comune").ToString)
+                file.WriteLine("</td>")
+
+                file.WriteLine("<td>")
+                file.WriteLine(riga.Item("provincia").ToString)
+                file.WriteLine("</td>")
+                file.WriteLine("</tr>")
+                file.WriteLine("</table>")
+
+                file.WriteLine("<hr align='center' height='1'>")
+
+                ' One block is written per linked building. riga is now the loop variable over
+                ' buildings, which is why the metric rows use rigaMetrici.
+                tbl = SoggettiFabbricatiRicerca(flagGiuridica, cf, denominazione, nome, sesso, datanasc, com)
+                For Each riga In tbl.Rows
+                    file.WriteLine("<b>-DATI FABBRICATO:</b><br>")
+                    file.WriteLine("<table width=""100%"" class=""testo"">")
+                    file.WriteLine("<tr>")
+                    file.WriteLine("<td>")
+                    file.WriteLine("<b>Cat.</b>")
+                    file.WriteLine("</td>")
+
+                    file.WriteLine("<td>")
+                    file.WriteLine("<b>Descrizione Cat.</b>")
+                    file.WriteLine("</td>")
+
+                    file.WriteLine("<td>")
+                    file.WriteLine("<b>Sezione</b>")
+                    file.WriteLine("</td>")
+
+                    file.WriteLine("<td>")
+                    file.WriteLine("<b>Foglio</b>")
+                    file.WriteLine("</td>")
+
+                    file.WriteLine("<td>")
+                    file.WriteLine("<b>Numero</b>")
+                    file.WriteLine("</td>")
+
+                    file.WriteLine("<td>")
+                    file.WriteLine("<b>Subalterno</b>")
+                    file.WriteLine("</td>")
+
+                    file.WriteLine("<td>")
+                    file.WriteLine("<b>Superficie catastale</b>")
+                    file.WriteLine("</td>")
+
+                    file.WriteLine("<td>")
+                    file.WriteLine("<b>Superficie Totale TARES</b>")
+                    file.WriteLine("</td>")
+
+                    file.WriteLine("</tr>")
+
+
+                    file.WriteLine("<tr>")
+
+                    file.WriteLine("<td>")
+                    file.WriteLine(riga.Item("Categoria").ToString)
+                    file.WriteLine("</td>")
+
+                    file.WriteLine("<td>")
+                    file.WriteLine(riga.Item("DescrizioneCategoria").ToString)
+                    file.WriteLine("</td>")
+
+                    file.WriteLine("<td>")
+                    file.WriteLine(riga.Item("SezUrb").ToString)
+                    file.WriteLine("</td>")
+
+                    file.WriteLine("<td>")
+                    file.WriteLine(riga.Item("Foglio").ToString)
+                    file.WriteLine("</td>")
+
+                    file.WriteLine("<td>")
+                    file.WriteLine(riga.Item("Numero").ToString)
+                    file.WriteLine("</td>")
+
+                    file.WriteLine("<td>")
+                    file.WriteLine(riga.Item("Sub").ToString)
+                    file.WriteLine("</td>")
+
+                    file.WriteLine("<td>")
+                    file.WriteLine(riga.Item("Superficie").ToString)
+                    file.WriteLine("</td>")
+
+                    file.WriteLine("<td>")
+                    file.WriteLine(riga.Item("SuperficieTotale").ToString)
+                    file.WriteLine("</td>")
+
+
+                    file.WriteLine("</tr>")
+                    file.WriteLine("</table>")
+                    file.WriteLine("<table class=""testo"">")
+                    file.WriteLine("<tr>")
+
+                    file.WriteLine("<td>")
+                    file.WriteLine("<b>Indirizzo Fabbricato</b>")
+                    file.WriteLine("</td>")
+
+                    file.WriteLine("<td>")
+                    file.WriteLine("<b>Località</b>")
+                    file.WriteLine("</td>")
+
+                    file.WriteLine("<td>")
+                    file.WriteLine("<b>Piano</b>")
+                    file.WriteLine("</td>")
+
+                    file.WriteLine("<td>")
+                    file.WriteLine("<b>Interno</b>")
+                    file.WriteLine("</td>")
+
+                    file.WriteLine("<td>")
+                    file.WriteLine("<b>Scala</b>")
+                    file.WriteLine("</td>")
+
+                    file.WriteLine("<td>")
+                    file.WriteLine("</td>")
+
+                    file.WriteLine("<td>")
+                    file.WriteLine("</td>")
+
+                    file.WriteLine("</tr>")
+
+                    file.WriteLine("<tr>")
+
+                    file.WriteLine("<td>")
+                    file.WriteLine(riga.Item("IndirizzoFabbricato").ToString)
+                    file.WriteLine("</td>")
+
+                    file.WriteLine("<td>")
+                    file.WriteLine(riga.Item("Localita").ToString)
+                    file.WriteLine("</td>")
+
+                    file.WriteLine("<td>")
+                    file.WriteLine(riga.Item("Piano").ToString)
+                    file.WriteLine("</td>")
+
+                    file.WriteLine("<td>")
+                    file.WriteLine(riga.Item("Interno").ToString)
+                    file.WriteLine("</td>")
+
+                    file.WriteLine("<td>")
+                    file.WriteLine(riga.Item("Scala").ToString)
+                    file.WriteLine("</td>")
+
+                    file.WriteLine("<td>")
+                    file.WriteLine("</td>")
+
+                    file.WriteLine("<td>")
+                    file.WriteLine("</td>")
+
+                    file.WriteLine("</tr>")
+
+                    file.WriteLine("</table>")
+
+                    file.WriteLine("<br><b>-DATI METRICI FABBRICATO:</b><br>")
+                    ' Uiu_Id comes from SoggettiFabbricatiRicerca and is the key passed for the
+                    ' room data.
+                    tbl = FabbricatiDatiMetriciRicerca(riga.Item("Uiu_Id"))
+                    file.WriteLine("<table class=""testo"">")
+                    file.WriteLine("<tr>")
+                    file.WriteLine("<td>")
+                    file.WriteLine("<b>Ambiente</b>")
+                    file.WriteLine("</td>")
+
+                    file.WriteLine("<td>")
+                    file.WriteLine("<b>Descrizione ambiente</b>")
+                    file.WriteLine("</td>")
+
+                    file.WriteLine("<td>")
+                    file.WriteLine("<b>Superficie ambiente</b>")
+                    file.WriteLine("</td>")
+
+                    file.WriteLine("<td>")
+                    file.WriteLine("<b>Altezza</b>")
+                    file.WriteLine("</td>")
+
+                    file.WriteLine("<td>")
+                    file.WriteLine("<b>Altezza massima</b>")
+                    file.WriteLine("</td>")
+
+                    file.WriteLine("</tr>")
+                    For Each rigaMetrici As DataRow In tbl.Rows
+                        file.WriteLine("<tr>")
+
+                        file.WriteLine("<td>")
+                        file.WriteLine(rigaMetrici.Item("Ambiente").ToString)
+                        file.WriteLine("</td>")
+
+                        file.WriteLine("<td>")
+                        file.WriteLine(rigaMetrici.Item("DescrizioneAmbiente").ToString)
+                        file.WriteLine("</td>")
+
+                        file.WriteLine("<td>")
+                        file.WriteLine(rigaMetrici.Item("SuperficieA").ToString)
+                        file.WriteLine("</td>")
+
+                        file.WriteLine("<td>")
+                        file.WriteLine(rigaMetrici.Item("Altezza").ToString)
+                        file.WriteLine("</td>")
+
+                        file.WriteLine("<td>")
+                        file.WriteLine(rigaMetrici.Item("AltezzaMax").ToString)
+                        file.WriteLine("</td>")
+
+                        file.WriteLine("</tr>")
+                    Next
+                    file.WriteLine("</table>")
+
+                    file.WriteLine("<hr align='center' height='1'>")
+                Next
+
+
+                file.WriteLine("</td></tr>")
+                file.WriteLine("</table>")
+
+            End If
+
+            file.WriteLine("</body>")
+            file.WriteLine("</html>")
+            file.Close()
+        End Using
         '--ritorna il percorso del file html
 
         Return IO.Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly().Location) & "\Temp\riepsogg.html"
@@ -622,8 +624,8 @@ Public Class TarsuEsplora
     End Function
 
     ''' <summary>
-    ''' Returns one row per import batch, with its type and comune. Without DISTINCT, a batch
-    ''' repeats once per DatiOut row, and it has NULL comune fields when it has no DatiOut row.
+    ''' Returns one row per import batch, with its type and comune. DISTINCT keeps a batch with
+    ''' several DatiOut rows to one row, and it has NULL comune fields when it has no DatiOut row.
     ''' </summary>
     Public Function OttieniRiepilogoFlussi() As DataTable
         Dim tbl As DataTable
@@ -632,7 +634,7 @@ Public Class TarsuEsplora
 
         tbl = New DataTable
 
-        sSQL = "  SELECT DatiRichiesta.IDImport,DatiTipoImport.DescrizioneTipoImport, DatiRichiesta.DataIniziale, DatiRichiesta.N_File, DatiRichiesta.N_File_Tot, Comuni.comune, Comuni.provincia, Comuni.cap "
+        sSQL = "  SELECT DISTINCT DatiRichiesta.IDImport,DatiTipoImport.DescrizioneTipoImport, DatiRichiesta.DataIniziale, DatiRichiesta.N_File, DatiRichiesta.N_File_Tot, Comuni.comune, Comuni.provincia, Comuni.cap "
         sSQL &= " FROM (((DatiRichiesta "
         sSQL &= "     LEFT JOIN DatiOut ON DatiOut.IDImport = DatiRichiesta.IDImport)"
         sSQL &= "     LEFT JOIN  Comuni  ON Comuni.codice_catastale = DatiOut.Comune) "

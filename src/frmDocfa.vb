@@ -101,7 +101,7 @@ Partial Public Class frmDocfa
         Call RicercaPlanimetrie()
     End Sub
 
-    Private Sub btnDocfaGeneraPdf_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDocfaGeneraPdf.Click
+    Private Async Sub btnDocfaGeneraPdf_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDocfaGeneraPdf.Click
         If grdDocfa.SelectedRows.Count = 0 Then
             MessageBox.Show("Selezionare una riga corrispondente al DOCFA da visualizzare", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Return
@@ -118,9 +118,10 @@ Partial Public Class frmDocfa
             MessageBox.Show(ex.Message, "Errore", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
-        ' Blocks the UI thread for 2 seconds with the button still disabled. It also runs when
-        ' MostraPDFDocfa throws, because the Catch does not return.
-        Threading.Thread.Sleep(2000)
+        ' The button stays disabled for 2 more seconds while the window keeps answering, so clicks
+        ' made meanwhile are dropped. It also waits when MostraPDFDocfa throws, because the Catch
+        ' does not return.
+        Await Task.Delay(2000)
 
         CType(sender, Button).Enabled = True
 

@@ -585,7 +585,13 @@ Partial Public Class frmEsploraTarsu
 
         ' The button cells are created before SettaGrigliaFabbricati applies column widths and
         ' styles, and CaricamentoNascondi comes last so the buttons are re-enabled only once the
-        ' grid is filled and laid out.
+        ' grid is filled and laid out. A query that failed in DoWork gives the controls back and
+        ' says why.
+        If e.Error IsNot Nothing Then
+            CaricamentoNascondi()
+            MessageBox.Show(e.Error.Message, "Errore", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return
+        End If
         Fn.GrigliaRiempi(grdFabbricati, e.Result)
         lblNumeroFabbricati.Text = e.Result.Rows.Count.ToString & " fabbricati visualizzati"
 
@@ -812,15 +818,15 @@ Partial Public Class frmEsploraTarsu
 
     Private Sub btnEsportaCSV_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEsportaCSV.Click
 
-        Dim frm As New frmEsportCSV
-
         If grdFabbricati.DataSource IsNot Nothing Then
 
             ' The grid's DataSource is handed over directly; it stays Nothing until the first
             ' search completes.
-            frm.DatiExport = grdFabbricati.DataSource
-            frm.TipoEsportDati = frmEsportCSV.TipoEsport.Fabbricati
-            frm.ShowDialog()
+            Using frm As New frmEsportCSV
+                frm.DatiExport = grdFabbricati.DataSource
+                frm.TipoEsportDati = frmEsportCSV.TipoEsport.Fabbricati
+                frm.ShowDialog()
+            End Using
 
         Else
 
@@ -837,11 +843,12 @@ Partial Public Class frmEsploraTarsu
             ' The summary file is built from the selected building's Uiu_Id and loaded into the
             ' viewer before the dialog opens.
             Dim strFile As String = mgrEsplora.FabbricatoStampaDettaglio(grdFabbricati.SelectedRows(0).Cells("Uiu_Id").Value.ToString)
-            Dim frm As New frmStampaGriglie
-            frm.NomeFile = strFile
-            frm.VisualizzaDocumento()
+            Using frm As New frmStampaGriglie
+                frm.NomeFile = strFile
+                frm.VisualizzaDocumento()
 
-            frm.ShowDialog()
+                frm.ShowDialog()
+            End Using
 
         Else
 

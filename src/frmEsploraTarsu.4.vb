@@ -12,21 +12,22 @@ Partial Public Class frmEsploraTarsu
 
         If grdSoggetti.SelectedRows.Count > 0 Then
 
-            Dim frmStampa As New frmStampaGriglie()
-            ' The check on FlagGiuridica turns it into a Boolean that is True only for "1". The
-            ' arguments are positional, and only the first selected row is used. The returned
-            ' value becomes the file the print form displays.
-            frmStampa.NomeFile = mgrEsplora.SoggettoStampaDettaglio(grdSoggetti.SelectedRows(0).Cells("FlagGiuridica").Value.ToString() = "1", _
-                                                grdSoggetti.SelectedRows(0).Cells("CF").Value.ToString(), _
-                                                grdSoggetti.SelectedRows(0).Cells("Denominazione").Value.ToString(), _
-                                                grdSoggetti.SelectedRows(0).Cells("Nome").Value.ToString(), _
-                                                grdSoggetti.SelectedRows(0).Cells("CodiceSesso").Value.ToString(), _
-                                                grdSoggetti.SelectedRows(0).Cells("DataNascita").Value.ToString(), _
-                                                grdSoggetti.SelectedRows(0).Cells("CodiceComune").Value.ToString())
-            ' The document is loaded before ShowDialog, which blocks until the print form is
-            ' closed.
-            frmStampa.VisualizzaDocumento()
-            frmStampa.ShowDialog()
+            Using frmStampa As New frmStampaGriglie()
+                ' The check on FlagGiuridica turns it into a Boolean that is True only for "1". The
+                ' arguments are positional, and only the first selected row is used. The returned
+                ' value becomes the file the print form displays.
+                frmStampa.NomeFile = mgrEsplora.SoggettoStampaDettaglio(grdSoggetti.SelectedRows(0).Cells("FlagGiuridica").Value.ToString() = "1", _
+                                                    grdSoggetti.SelectedRows(0).Cells("CF").Value.ToString(), _
+                                                    grdSoggetti.SelectedRows(0).Cells("Denominazione").Value.ToString(), _
+                                                    grdSoggetti.SelectedRows(0).Cells("Nome").Value.ToString(), _
+                                                    grdSoggetti.SelectedRows(0).Cells("CodiceSesso").Value.ToString(), _
+                                                    grdSoggetti.SelectedRows(0).Cells("DataNascita").Value.ToString(), _
+                                                    grdSoggetti.SelectedRows(0).Cells("CodiceComune").Value.ToString())
+                ' The document is loaded before ShowDialog, which blocks until the print form is
+                ' closed.
+                frmStampa.VisualizzaDocumento()
+                frmStampa.ShowDialog()
+            End Using
 
         Else
             MessageBox.Show("Selezionare un soggetto", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -40,13 +41,14 @@ Partial Public Class frmEsploraTarsu
     ''' </summary>
     Private Sub btnEsportCSVSoggetti_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEsportCSVSoggetti.Click
 
-        Dim frmExportCSV As New frmEsportCSV()
         ' A null DataSource means no search has been run yet. The cast requires the grid to be
         ' bound directly to a DataTable.
         If grdSoggetti.DataSource IsNot Nothing Then
-            frmExportCSV.DatiExport = CType(grdSoggetti.DataSource, DataTable)
-            frmExportCSV.TipoEsportDati = frmEsportCSV.TipoEsport.Soggetti
-            frmExportCSV.ShowDialog()
+            Using frmExportCSV As New frmEsportCSV()
+                frmExportCSV.DatiExport = CType(grdSoggetti.DataSource, DataTable)
+                frmExportCSV.TipoEsportDati = frmEsportCSV.TipoEsport.Soggetti
+                frmExportCSV.ShowDialog()
+            End Using
         Else
             MessageBox.Show("Fare click sul pulsante Cerca per caricare i dati da esportare", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
@@ -473,7 +475,7 @@ Partial Public Class frmEsploraTarsu
             LicenseManager.ProductLink.SendAction(LicenseManager.ProductInfo.ProductType.Licenza, objActionInClient, Sicurezza.Username, Sicurezza.Password)
 
         Catch ex As Exception
-            ctxMenuSoggetti.Hide()
+            ctxMenuSoggettiCointestatari.Hide()
             MessageBox.Show(ex.Message, "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End Try

@@ -20,7 +20,7 @@ Public Class frmMain
     ''' licences and labels are set up. The subscription check and the link polling start last.
     ''' </summary>
     Private Sub frmMain_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
-        EseguiAggiornamentiVersione()
+        If Not EseguiAggiornamentiVersione() Then Return
         EstraiConvertitorePDF()
         EliminaFileTemporanei()
         InizializzaLicenzeComuni()
@@ -32,17 +32,19 @@ Public Class frmMain
         bckComandi.RunWorkerAsync()
     End Sub
 
-    Sub EseguiAggiornamentiVersione()
+    Function EseguiAggiornamentiVersione() As Boolean
         Try
             'Aggiornamenti di release, query, allineamento database etc.
             AggiornamentiVersione.Applica()
+            Return True
         Catch ex As Exception
-            ' Application.Exit is requested on failure, because the rest of the program expects
-            ' the updates to be applied.
+            ' Application.Exit is requested on failure, and False stops the caller, because the
+            ' rest of the program expects the updates to be applied.
             MessageBox.Show("La procedura di applicazione degli aggiornamenti non è riuscita, il software verrà chiuso, dettagli:" & ex.Message)
             Application.Exit()
+            Return False
         End Try
-    End Sub
+    End Function
 
     Sub InizializzaInformazioniVersioneLicenzaUtente()
         lblDescrizioneLogIn.Text = "Utente attualmente connesso:" + Sicurezza.Username + " in data " + Date.Now.ToString

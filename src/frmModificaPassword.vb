@@ -23,7 +23,7 @@ Public Class frmModificaPassword
             Return False
         ElseIf txtConfermaNuovaPassword.Text = "" Then
             MessageBox.Show("Immettere la nuova password di conferma", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            txtNuovaPassword.Focus()
+            txtConfermaNuovaPassword.Focus()
             Return False
         ElseIf txtNuovaPassword.Text.ToLower <> txtConfermaNuovaPassword.Text.ToLower Then
             MessageBox.Show("La nuova password e la password di conferma devono coincidere", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -56,7 +56,7 @@ Public Class frmModificaPassword
                 ' Runs before the session value is overwritten, so it still receives the current
                 ' password; the new one is saved lowercased.
                 Sicurezza.CambiaPassword(Sicurezza.Username, Sicurezza.Password, txtNuovaPassword.Text.Trim.ToLower)
-                Sicurezza.Password = txtNuovaPassword.Text.ToLower
+                Sicurezza.Password = txtNuovaPassword.Text.Trim.ToLower
                 MessageBox.Show("Password modificata con successo", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Me.Close()
             End If

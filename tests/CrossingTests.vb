@@ -90,6 +90,8 @@ Public Class CrossingTests
                 Dim archivio As String = Path.Combine(amb.Cartella, "Archivio", "1")
                 If Directory.Exists(Temp) Then Directory.Delete(Temp, True)
                 Assert.StartsWith("Impossibile trovare il file", Messaggi(Sub() f.btnDocfaGeneraPdf.PerformClick()).Single())
+                ' The button comes back two seconds later.
+                Ambiente.Attendi(Function() f.btnDocfaGeneraPdf.Enabled)
                 Directory.CreateDirectory(Path.Combine(archivio, "Planimetrie"))
                 File.WriteAllText(Path.Combine(archivio, "TO0001.DAT"), "DOCFA")
                 ' The hand-over starts the batch file, which this host cannot run ("Access denied" under Mono).

@@ -110,8 +110,13 @@ Public Class ExplorerTests
                          ApriRiga(esplora.grdFabbricati, 1, True)
                          Assert.Equal("1 ambienti trovati", esplora.lblNumeroFabbricatiDatiMetrici.Text)
                          Assert.Equal("1 intestatari visualizzati", esplora.lblNumeroFabbricatoIntestatari.Text)
+
+                         ' A search that fails in its worker says why and gives the controls back.
+                         Dichiarazioni.DB.ExecQry("DROP TABLE Uiu")
+                         Cerca(esplora)
                      End Sub)
-            Assert.Equal({"Filtro denominazione deve essere un numerico"}, finestre)
+            Assert.Equal("Filtro denominazione deve essere un numerico", finestre(0))
+            Assert.Contains("Uiu", finestre(1))
         End Using
     End Sub
 
@@ -183,6 +188,28 @@ Public Class ExplorerTests
             Assert.StartsWith("Uiu_Id;DescrizioneShortTipoImport;Categoria;", fabbricati(0))
             Assert.Equal(2, soggetti.Length)
             Assert.Contains(";BNCNNA80C55F205Y;BIANCHI;ANNA;", soggetti(1))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LaGrigliaInHtmlELaCopiaDiUnaRigaPortanoICampiVuoti()
+        Using New Ambiente
+            Using griglia As New DataGridView
+                griglia.Columns.Add("Foglio", "Foglio")
+                griglia.Columns.Add("Numero", "Numero")
+                griglia.Rows.Add("12")
+                Dim pagina As String = File.ReadAllText(Fn.EsportaGrigliaHtml(griglia, "griglia.html", "Fabbricati"))
+                Assert.Contains("<td>12</td>", pagina)
+                Assert.Contains("<td></td>", pagina)
+            End Using
+
+            Dim tabella As New DataTable
+            tabella.Columns.Add("Superficie", GetType(Double))
+            tabella.Columns.Add("DataNascita", GetType(Date))
+            tabella.Rows.Add(DBNull.Value, New Date(1970, 1, 1))
+            Dim copia As DataRow = Nothing
+            Fn.CopiaRiga(tabella.Rows(0), copia)
+            Assert.Equal(tabella.Rows(0).ItemArray, copia.ItemArray)
         End Using
     End Sub
 

@@ -62,7 +62,9 @@ Public Class ImportTests
             Assert.Equal(Date.Today, Planimetrie.RicercaRiepilogoFlussi("IDImport,DataImportazione,NumeroRighe", "").Rows(0)("DataImportazione"))
 
             Dim esplora As New TarsuEsplora
+            Dichiarazioni.DB.ExecQry("INSERT INTO DatiOut (IDImport, Comune, DatiOut_Id) VALUES (1, 'L219', '1')")
             Dim flussi = esplora.OttieniRiepilogoFlussi()
+            Assert.Equal(1, flussi.Rows.Count)
             Assert.Equal("Dati metrici TARSU", flussi.Rows(0)("DescrizioneTipoImport"))
             Assert.Equal("TORINO", flussi.Rows(0)("comune"))
             Assert.Equal(New Date(2013, 1, 1), flussi.Rows(0)("DataIniziale"))
