@@ -143,10 +143,10 @@ Public Class InfoField
                 If txt <> "" Then txt = txt.Substring(0, txt.Length - 1) + "." + txt.Substring(txt.Length - 1, 1)
                 Return DB.fNum(txt)
             Case Tipo.NumericoIIIIIIIDD
-                If RimuoviZeroIniziali Then
+                If RimuoviZeroIniziali And txt <> "" Then
                     txt = Fn.RimuoviZeroIniziale(txt)
-                    ' Padding comes before the empty test, so the text is always at least three
-                    ' characters long here. "5" gives "005" and then "0.05".
+                    ' Blank text stays empty; any other text is at least three characters long
+                    ' here. "5" gives "005" and then "0.05", and "000" gives "0.00".
                     txt = txt.PadLeft(3, "0"c)
                 End If
                 If txt <> "" Then txt = txt.Substring(0, txt.Length - 2) + "." + txt.Substring(txt.Length - 2, 2)
@@ -155,7 +155,9 @@ Public Class InfoField
                 If RimuoviZeroIniziali Then
                     txt = Fn.RimuoviZeroIniziale(txt)
                 End If
-                ' The last three digits become decimals, so "12345" gives "12.345".
+                ' The last three digits become decimals, so "12345" gives "12.345" and "42" gives
+                ' "0042" and then "0.042".
+                If txt <> "" Then txt = txt.PadLeft(4, "0"c)
                 If txt <> "" Then txt = txt.Substring(0, txt.Length - 3) + "." + txt.Substring(txt.Length - 3, 3)
                 Return DB.fNum(txt)
             Case Else
@@ -259,6 +261,8 @@ Public Class InfoField
                 If RimuoviZeroIniziali Then
                     valore = Fn.RimuoviZeroIniziale(valore)
                 End If
+                ' "5" becomes "005" and then "0.05".
+                If valore <> "" Then valore = valore.PadLeft(3, "0"c)
                 If valore <> "" Then valore = valore.Substring(0, valore.Length - 2) + "." + valore.Substring(valore.Length - 2, 2)
                 Return DB.fNum(valore)
             Case Else

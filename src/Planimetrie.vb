@@ -77,6 +77,7 @@ Public Class Planimetrie
         sql = sql & DB.Concat(DB.fStr(LicenseManager.ProductConfiguration.Current.PathFile & "\" & Planimetrie.NOME_CARTELLA_ARCHIVIO & "\"), "fIDImport", "'\'", "NomeFile", DB.fStr("." & "1".PadLeft(3, "0"c))) & " AS PercorsoFile"
         sql = sql & " FROM CAT_Planimetrie WHERE 1=1 "
 
+        sql = sql & " AND Sezione=" & DB.fStr(sezione)
         sql = sql & " AND Foglio=" & DB.fStr(foglio)
         sql = sql & " AND Numero=" & DB.fStr(numero)
         sql = sql & " AND Subalterno=" & DB.fStr(subalterno)
@@ -240,9 +241,12 @@ Public Class Planimetrie
 
         connessione = DB.GetNewConnection
         transazione = connessione.BeginTransaction
+        Dim sr As StreamReader = Nothing
+        Dim pathPlanimetrie As String = ""
+        Try
 
 
-        Dim sr As New StreamReader(nomeFile)
+        sr = New StreamReader(nomeFile)
 
         Dim rigaLetta As String = ""
 
@@ -268,7 +272,7 @@ Public Class Planimetrie
         'CARTELLA PLANIMETRIE
         '-----------------------
 
-        Dim pathPlanimetrie As String = LicenseManager.ProductConfiguration.Current.PathFile & "\" & Planimetrie.NOME_CARTELLA_ARCHIVIO & "\" & IDImport
+        pathPlanimetrie = LicenseManager.ProductConfiguration.Current.PathFile & "\" & Planimetrie.NOME_CARTELLA_ARCHIVIO & "\" & IDImport
         ' The folder is emptied because CopyTo below does not overwrite and would throw on a file
         ' that already exists.
         If Directory.Exists(pathPlanimetrie) Then Directory.Delete(pathPlanimetrie, True)
@@ -372,7 +376,16 @@ Public Class Planimetrie
 
         sr.Close()
         transazione.Commit()
-
+        Catch
+            ' Whatever fails, the file copy included, no archive folder is left behind.
+            If Directory.Exists(pathPlanimetrie) Then Directory.Delete(pathPlanimetrie, True)
+            Throw
+        Finally
+            ' Disposing a transaction that was not committed rolls it back.
+            If sr IsNot Nothing Then sr.Close()
+            transazione.Dispose()
+            connessione.Close()
+        End Try
 
     End Sub
 End Class

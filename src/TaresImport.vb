@@ -130,6 +130,7 @@ Public Class TaresImport
                 Try
                     cmd.ExecuteNonQuery()
                 Catch ex As Exception
+                    coneth.Close()
                     Throw ex
                 End Try
 

@@ -123,6 +123,7 @@ Public Class TarsuImport
                 Try
                     cm.ExecuteNonQuery()
                 Catch ex As Exception
+                    cn.Close()
                     Throw ex
                 End Try
             Next

@@ -72,7 +72,7 @@ Public Class frmImportDatiMetriciTares
 
     Public Function ControllaSeFilePresente(ByVal nome As String) As Boolean
         For Each it As Windows.Forms.ListViewItem In lstFileImport.Items
-            If it.SubItems(1).Text & "\" & it.SubItems(0).Text = nome Then Return True
+            If IO.Path.Combine(it.SubItems(1).Text, it.SubItems(0).Text) = nome Then Return True
         Next
         Return False
     End Function

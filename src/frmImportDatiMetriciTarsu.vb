@@ -70,12 +70,12 @@ Public Class frmImportDatiMetriciTarsu
     End Sub
 
     ''' <summary>
-    ''' Compares the rebuilt folder + "\" + name with the given path as an exact string, so two
+    ''' Compares the folder combined with the name with the given path as an exact string, so two
     ''' spellings of the same file are both added.
     ''' </summary>
     Public Function ControllaSeFilePresente(ByVal nome As String) As Boolean
         For Each item As ListViewItem In lstFileImport.Items
-            If item.SubItems.Item(1).Text & "\" & item.SubItems.Item(0).Text = nome Then
+            If IO.Path.Combine(item.SubItems.Item(1).Text, item.SubItems.Item(0).Text) = nome Then
                 Return True
             End If
         Next

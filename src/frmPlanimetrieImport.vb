@@ -211,6 +211,7 @@ Public Class frmPlanimetrieImport
                 If info.IDImport = "" Then
                     'se non c'è l'ID, si tratta di una riga da cui è possibile estrarre dati e quindi è un record che origina un flusso in import
                     AggiornaImportato(info.Path, info.NomeFile, -1, "Import in corso...")
+                    RemoveHandler myImmobFantasma.MessaggioImport, AddressOf Import_MessaggioImport
                     AddHandler myImmobFantasma.MessaggioImport, AddressOf Import_MessaggioImport
                     myImmobFantasma.EseguiImport(info.Path, info.NomeFile)
                     AggiornaImportato(info.Path, info.NomeFile, 0, "")

@@ -91,7 +91,7 @@ Public Class frmSincronizzaDatiMetriciDocfa
       pbarStatoIncroci.Maximum = max
       pbarStatoIncroci.Value = corrente
       pbarStatoIncroci.Refresh()
-      lblPercentuale.Text = FormattaVirgola(Math.Round((corrente / max) * 100, 2).ToString) & " %"
+      lblPercentuale.Text = FormattaVirgola(Math.Round(If(max = 0, 100, (corrente / max) * 100), 2).ToString) & " %"
       lblDescrizione.Text = descrizione
       lblDescrizione.Refresh()
     End If

@@ -48,8 +48,8 @@ Public Class frmSincronizzaDatiMetriciPlanimetrie
 
             DB.ExecQry(StrSql, TabellaPlanimetrie, Nothing, Nothing)
 
-            ' Each plan row runs one UPDATE, keyed on its trimmed Foglio, Numero, Denominatore and
-            ' Subalterno.
+            ' Each plan row runs one UPDATE, keyed on its trimmed Foglio, Numero, Denominatore,
+            ' Subalterno and Sezione.
             For Contatore As Integer = 0 To TabellaPlanimetrie.Rows.Count - 1
                 SettaProgresso(Contatore, TabellaPlanimetrie.Rows.Count - 1, "Incrocio planimetrie")
 
@@ -59,6 +59,7 @@ Public Class frmSincronizzaDatiMetriciPlanimetrie
                 StrSql = StrSql + "    AND " + DB.ValueIfNull(DB.IIf(DB.IsNumeric("Identificativo.Numero"), DB.fCnStr(DB.fCnLng("Identificativo.Numero")), "Identificativo.Numero"), "''", True) + "=" + DB.fStr(TabellaPlanimetrie.Rows(Contatore)("Numero").ToString.Trim)
                 StrSql &= "    AND " & DB.ValueIfValue(DB.ValueIfNull(DB.IIf(DB.IsNumeric("Identificativo.Denominatore"), DB.fCnStr(DB.fCnLng("Identificativo.Denominatore")), "Identificativo.Denominatore"), "''", True), "'0'", "''") & "=" & DB.fStr(TabellaPlanimetrie.Rows(Contatore)("Denominatore").ToString.Trim)
                 StrSql = StrSql + "    AND " + DB.ValueIfNull(DB.IIf(DB.IsNumeric("Identificativo.Sub"), DB.fCnStr(DB.fCnLng("Identificativo.Sub")), "Identificativo.Sub"), "''", True) + "=" + DB.fStr(TabellaPlanimetrie.Rows(Contatore)("Subalterno").ToString.Trim)
+                StrSql = StrSql + "    AND " + DB.ValueIfNull(DB.IIf(DB.IsNumeric("Identificativo.SezUrb"), DB.fCnStr(DB.fCnLng("Identificativo.SezUrb")), "Identificativo.SezUrb"), "''", True) + "=" + DB.fStr(TabellaPlanimetrie.Rows(Contatore)("Sezione").ToString.Trim)
 
                 DB.ExecQry(StrSql)
                 ' Cancel is checked only after a row's UPDATE, so that row is already written, and
@@ -92,7 +93,7 @@ Public Class frmSincronizzaDatiMetriciPlanimetrie
             Me.pbarStatoIncroci.Refresh()
 
             ' For example, corrente 3 with max 8 gives 37.5 before formatting.
-            Me.lblPercentuale.Text = Fn.FormattaVirgola(Math.Round(corrente / max * 100, 2).ToString) & " %"
+            Me.lblPercentuale.Text = Fn.FormattaVirgola(Math.Round(If(max = 0, 100, corrente / max * 100), 2).ToString) & " %"
 
             Me.lblDescrizione.Text = descrizione
             Me.lblDescrizione.Refresh()

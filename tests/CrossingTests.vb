@@ -65,6 +65,7 @@ Public Class CrossingTests
         Using amb As New Ambiente
             Call New Planimetrie().EseguiImport(CartellaPlanimetrie, Path.Combine(CartellaPlanimetrie, "indice.txt"))
             TarsuImport.EseguiImport(Tarsu)
+            Dichiarazioni.DB.ExecQry("INSERT INTO CAT_Planimetrie (IDPlanimetria, fIDImport, Sezione, Foglio, Numero, Subalterno, NomeFile) VALUES (9, 1, 'B', '12', '346', '1', 'P0009')")
 
             Dim f As New frmSincronizzaDatiMetriciPlanimetrie
             Assert.Equal({"Sincronizzazione avvenuta con successo"}, Messaggi(Sub() f.ShowDialog()))

@@ -51,13 +51,21 @@ Public Class ImportTests
     Public Sub ImportPlanimetrieArchiviaIFileERiepilogoEliminaIFlussi()
         Using amb As New Ambiente
             Dim cartella As String = Path.Combine(Ambiente.Dati, "Planimetrie")
+            Dim archivio As String = Path.Combine(LicenseManager.ProductConfiguration.Current.PathFile, Planimetrie.NOME_CARTELLA_ARCHIVIO, "1")
             Dim pl As New Planimetrie
+            ' A plan file that cannot be read stops the import and leaves nothing behind, so it can be run again.
+            Using bloccato As New FileStream(Path.Combine(cartella, "P0002.001"), FileMode.Open, FileAccess.Read, FileShare.None)
+                Assert.Throws(Of IOException)(Sub() pl.EseguiImport(cartella, Path.Combine(cartella, "indice.txt")))
+            End Using
+            Assert.False(Directory.Exists(archivio))
+            File.Open(Path.Combine(cartella, "indice.txt"), FileMode.Open, FileAccess.ReadWrite, FileShare.None).Dispose()
             pl.EseguiImport(cartella, Path.Combine(cartella, "indice.txt"))
             TarsuImport.EseguiImport(Tarsu)
 
+            Dichiarazioni.DB.ExecQry("INSERT INTO CAT_Planimetrie (IDPlanimetria, fIDImport, Sezione, Foglio, Numero, Subalterno, NomeFile) VALUES (9, 1, 'B', '12', '345', '3', 'P0009')")
             Dim righe As DataTable = Planimetrie.Ricerca("", "12", "345", "3")
             Assert.Equal("P0001", righe.Rows.Cast(Of DataRow).Single()("NomeFile"))
-            Assert.True(File.Exists(Path.Combine(LicenseManager.ProductConfiguration.Current.PathFile, Planimetrie.NOME_CARTELLA_ARCHIVIO, "1", "P0002.001")))
+            Assert.True(File.Exists(Path.Combine(archivio, "P0002.001")))
             Assert.Equal(2L, Planimetrie.RicercaRiepilogoFlussi("IDImport,DataImportazione,NumeroRighe", "DataImportazione").Rows(0)("NumeroRighe"))
             Assert.Equal(Date.Today, Planimetrie.RicercaRiepilogoFlussi("IDImport,DataImportazione,NumeroRighe", "").Rows(0)("DataImportazione"))
 
@@ -75,6 +83,12 @@ Public Class ImportTests
             Assert.Equal(0L, amb.Valore("SELECT COUNT(*) FROM Pf"))
             Assert.Equal(0L, amb.Valore("SELECT COUNT(*) FROM CAT_Planimetrie"))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub ImportoAPosizioneFissaSottoLUnita()
+        Assert.Equal("0.042", New InfoField("Importo", InfoField.Tipo.NumericoIIIIIIIDDD, 0, 5).OttieniValoreDB("00042"))
+        Assert.Equal("0.05", New InfoField("Importo", InfoField.Tipo.NumericoIIIIIIIDD, 0, 0).FormattaValoreDB("05"))
     End Sub
 
 End Class
