@@ -246,136 +246,136 @@ Public Class Planimetrie
         Try
 
 
-        sr = New StreamReader(nomeFile)
+            sr = New StreamReader(nomeFile)
 
-        Dim rigaLetta As String = ""
+            Dim rigaLetta As String = ""
 
-        Dim campiEstrapolati() As String
-        Dim campoTracciato As InfoField
+            Dim campiEstrapolati() As String
+            Dim campoTracciato As InfoField
 
-        Dim numerorighetotali As Integer
-        Dim numerorigaattuale As Integer
+            Dim numerorighetotali As Integer
+            Dim numerorigaattuale As Integer
 
-        Dim sqlCampi As String
-        Dim sqlValori As String
-        Dim sql As String
-        Dim condiz As String
-
-
-        Dim CampoAggiunto As Boolean
-
-        ' The ID is taken inside the transaction, so it is shared by the header row, the detail
-        ' rows and the archive folder.
-        Dim IDImport As String = DB.ProssimoID(Dichiarazioni.CAT_PlanimetrieImport._IDImport, Dichiarazioni.CAT_PlanimetrieImport._TableName, connessione, transazione)
-
-        '-----------------------
-        'CARTELLA PLANIMETRIE
-        '-----------------------
-
-        pathPlanimetrie = LicenseManager.ProductConfiguration.Current.PathFile & "\" & Planimetrie.NOME_CARTELLA_ARCHIVIO & "\" & IDImport
-        ' The folder is emptied because CopyTo below does not overwrite and would throw on a file
-        ' that already exists.
-        If Directory.Exists(pathPlanimetrie) Then Directory.Delete(pathPlanimetrie, True)
-        Directory.CreateDirectory(pathPlanimetrie)
+            Dim sqlCampi As String
+            Dim sqlValori As String
+            Dim sql As String
+            Dim condiz As String
 
 
-        '----------
-        'IMPORT
-        '----------
+            Dim CampoAggiunto As Boolean
 
-        numerorigaattuale = 0
-        ' The count is taken before reading so it can be stored in the header and shown in
-        ' progress messages.
-        numerorighetotali = FileOttieniNumeroRighe(nomeFile)
+            ' The ID is taken inside the transaction, so it is shared by the header row, the detail
+            ' rows and the archive folder.
+            Dim IDImport As String = DB.ProssimoID(Dichiarazioni.CAT_PlanimetrieImport._IDImport, Dichiarazioni.CAT_PlanimetrieImport._TableName, connessione, transazione)
 
-        '-----------------------
-        'TESTATA IMPORT
-        '-----------------------
+            '-----------------------
+            'CARTELLA PLANIMETRIE
+            '-----------------------
 
-        sql = "  INSERT INTO " & Dichiarazioni.CAT_PlanimetrieImport._TableName & "(" & Dichiarazioni.CAT_PlanimetrieImport._IDImport _
-        & "     ," & Dichiarazioni.CAT_PlanimetrieImport._DataImportazione _
-        & "                                                " & "," & Dichiarazioni.CAT_PlanimetrieImport._NumeroRighe & ") "
-        ' Only the date part is stored.
-        sql = sql & " VALUES (" & DB.fNum(IDImport) _
-                        & "," & DB.fDate(Date.Now.ToShortDateString) _
-                        & "," & DB.fNum(numerorighetotali) _
-                        & ")"
-
-        DB.ExecQry(sql, connessione, transazione)
-
-        '-----------------
-        'LETTURA DEL FILE
-        '-----------------
-        While Not sr.EndOfStream
-
-            Try
-
-                'raise degli eventi per notificare al program del processo in esecuzione
-                numerorigaattuale += 1
-                ' The event fires before the line is read, so numbering starts at 1.
-                RaiseEvent MessaggioImport("Import file: riga " & numerorigaattuale.ToString & " di " & numerorighetotali, nomeFile, nomeFile)
+            pathPlanimetrie = LicenseManager.ProductConfiguration.Current.PathFile & "\" & Planimetrie.NOME_CARTELLA_ARCHIVIO & "\" & IDImport
+            ' The folder is emptied because CopyTo below does not overwrite and would throw on a file
+            ' that already exists.
+            If Directory.Exists(pathPlanimetrie) Then Directory.Delete(pathPlanimetrie, True)
+            Directory.CreateDirectory(pathPlanimetrie)
 
 
-                rigaLetta = sr.ReadLine()
-                campiEstrapolati = rigaLetta.Split("|"c)
+            '----------
+            'IMPORT
+            '----------
+
+            numerorigaattuale = 0
+            ' The count is taken before reading so it can be stored in the header and shown in
+            ' progress messages.
+            numerorighetotali = FileOttieniNumeroRighe(nomeFile)
+
+            '-----------------------
+            'TESTATA IMPORT
+            '-----------------------
+
+            sql = "  INSERT INTO " & Dichiarazioni.CAT_PlanimetrieImport._TableName & "(" & Dichiarazioni.CAT_PlanimetrieImport._IDImport _
+            & "     ," & Dichiarazioni.CAT_PlanimetrieImport._DataImportazione _
+            & "                                                " & "," & Dichiarazioni.CAT_PlanimetrieImport._NumeroRighe & ") "
+            ' Only the date part is stored.
+            sql = sql & " VALUES (" & DB.fNum(IDImport) _
+                            & "," & DB.fDate(Date.Now.ToShortDateString) _
+                            & "," & DB.fNum(numerorighetotali) _
+                            & ")"
+
+            DB.ExecQry(sql, connessione, transazione)
+
+            '-----------------
+            'LETTURA DEL FILE
+            '-----------------
+            While Not sr.EndOfStream
+
+                Try
+
+                    'raise degli eventi per notificare al program del processo in esecuzione
+                    numerorigaattuale += 1
+                    ' The event fires before the line is read, so numbering starts at 1.
+                    RaiseEvent MessaggioImport("Import file: riga " & numerorigaattuale.ToString & " di " & numerorighetotali, nomeFile, nomeFile)
 
 
-                'CREAZIONE SQL AGGIORNAMENTO/INSERIMENTO DATABASE  
-                '----------------------------------------------------
-                condiz = ""
-                sqlCampi = ""
-                sqlValori = ""
-                CampoAggiunto = False
+                    rigaLetta = sr.ReadLine()
+                    campiEstrapolati = rigaLetta.Split("|"c)
 
 
-                'PLANIMETRIE
-                For Each campoTracciato In Tracciato_Planimetrie
-                    ' Every field is added, so CampoAggiunto is True whenever the layout is not
-                    ' empty. Values are taken by position from the raw line.
-                    condiz = condiz & "," & campoTracciato.NomeDatabase
-                    sqlValori = sqlValori & "," & campoTracciato.OttieniValorePosizionaleDB(rigaLetta)
-                    CampoAggiunto = True
-                Next
-
-                If CampoAggiunto Then
-                    'CAT_Planimetrie
-                    sql = "  INSERT INTO " & Dichiarazioni.CAT_Planimetrie._TableName & "(" & Dichiarazioni.CAT_Planimetrie._IDPlanimetria _
-                                    & "                                                " _
-                                    & "                         " & "," & Dichiarazioni.CAT_Planimetrie._fIDImport _
-                                    & "                         " & condiz _
-                                    & ") "
-                    ' Each row gets its own ID within the same transaction.
-                    sql = sql & " VALUES             (" & DB.fNum(Dichiarazioni.DB.ProssimoID(Dichiarazioni.CAT_Planimetrie._IDPlanimetria, Dichiarazioni.CAT_Planimetrie._TableName, connessione, transazione)) _
-                                            & "," & DB.fNum(IDImport) _
-                                            & sqlValori _
-                                            & ")"
-
-                    DB.ExecQry(sql, connessione, transazione)
-                End If
+                    'CREAZIONE SQL AGGIORNAMENTO/INSERIMENTO DATABASE  
+                    '----------------------------------------------------
+                    condiz = ""
+                    sqlCampi = ""
+                    sqlValori = ""
+                    CampoAggiunto = False
 
 
-            Catch ex As Exception
+                    'PLANIMETRIE
+                    For Each campoTracciato In Tracciato_Planimetrie
+                        ' Every field is added, so CampoAggiunto is True whenever the layout is not
+                        ' empty. Values are taken by position from the raw line.
+                        condiz = condiz & "," & campoTracciato.NomeDatabase
+                        sqlValori = sqlValori & "," & campoTracciato.OttieniValorePosizionaleDB(rigaLetta)
+                        CampoAggiunto = True
+                    Next
 
-                ' Any row error rolls back the header and all rows, then reports the 1-based row
-                ' number.
-                sr.Close()
-                transazione.Rollback()
-                Throw New Exception("Errore durante l'importazione del file, riga " & numerorigaattuale.ToString & ":" & ex.Message)
+                    If CampoAggiunto Then
+                        'CAT_Planimetrie
+                        sql = "  INSERT INTO " & Dichiarazioni.CAT_Planimetrie._TableName & "(" & Dichiarazioni.CAT_Planimetrie._IDPlanimetria _
+                                        & "                                                " _
+                                        & "                         " & "," & Dichiarazioni.CAT_Planimetrie._fIDImport _
+                                        & "                         " & condiz _
+                                        & ") "
+                        ' Each row gets its own ID within the same transaction.
+                        sql = sql & " VALUES             (" & DB.fNum(Dichiarazioni.DB.ProssimoID(Dichiarazioni.CAT_Planimetrie._IDPlanimetria, Dichiarazioni.CAT_Planimetrie._TableName, connessione, transazione)) _
+                                                & "," & DB.fNum(IDImport) _
+                                                & sqlValori _
+                                                & ")"
 
-            End Try
+                        DB.ExecQry(sql, connessione, transazione)
+                    End If
 
 
-        End While
+                Catch ex As Exception
 
-        ' Files are copied only after every row has been inserted, and before the commit.
-        Dim di As New IO.DirectoryInfo(path)
+                    ' Any row error rolls back the header and all rows, then reports the 1-based row
+                    ' number.
+                    sr.Close()
+                    transazione.Rollback()
+                    Throw New Exception("Errore durante l'importazione del file, riga " & numerorigaattuale.ToString & ":" & ex.Message)
 
-        For Each dri As IO.FileInfo In di.GetFiles("*.*")
-            dri.CopyTo(pathPlanimetrie & "\" & IO.Path.GetFileName(dri.FullName))
-        Next
+                End Try
 
-        sr.Close()
-        transazione.Commit()
+
+            End While
+
+            ' Files are copied only after every row has been inserted, and before the commit.
+            Dim di As New IO.DirectoryInfo(path)
+
+            For Each dri As IO.FileInfo In di.GetFiles("*.*")
+                dri.CopyTo(pathPlanimetrie & "\" & IO.Path.GetFileName(dri.FullName))
+            Next
+
+            sr.Close()
+            transazione.Commit()
         Catch
             ' Whatever fails, the file copy included, no archive folder is left behind.
             If Directory.Exists(pathPlanimetrie) Then Directory.Delete(pathPlanimetrie, True)
