@@ -6,7 +6,7 @@ Public Class frmInfo
          "Telefono:   0123456789" & vbCrLf & _
          "Mail:           assistenza@helpdesk.example"
 
-        lblVersione.Text = "v. " & CStr(4) & "." & CStr(1) & " Build " & CStr(15)
+        lblVersione.Text = "v. " & RisorseGlobali.RELEASE & "." & RisorseGlobali.VERSIONE & " Build " & RisorseGlobali.BUILD
     End Sub
 
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click

@@ -4,7 +4,7 @@ Public Class frmInfoVersione
     End Sub
 
     Private Sub frmInfoVersione_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Same string as frmInfo, giving "v. 4.1 Build 15"; change both together.
-        lblVersione.Text = "v. " & CStr(4) & "." & CStr(1) & " Build " & CStr(15)
+        ' Same string as frmInfo, for example "v. 4.1 Build 15".
+        lblVersione.Text = "v. " & RisorseGlobali.RELEASE & "." & RisorseGlobali.VERSIONE & " Build " & RisorseGlobali.BUILD
     End Sub
 End Class

@@ -25,12 +25,12 @@ Partial Class frmMain
         Me.components = New System.ComponentModel.Container()
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
         Me.FileToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripMenuItem3 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileConfigurazioneIniziale = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuInsertNewSerial = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripMenuItem4 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripMenuItem5 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileConnessioneProdotti = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileCollegamentoProdotti = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuFileBackupDatabase = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripMenuItem6 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFileApriCartellaDatabase = New System.Windows.Forms.ToolStripMenuItem()
         Me.EsciToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ImportToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.EseguiImportDatiMetriciTarsu = New System.Windows.Forms.ToolStripMenuItem()
@@ -41,7 +41,7 @@ Partial Class frmMain
         Me.CambioPasswordToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.tlsiLicenza = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuInfoVersione = New System.Windows.Forms.ToolStripMenuItem()
         Me.InformazioniSulProgrammaToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.tlsMenu = New System.Windows.Forms.ToolStrip()
         Me.btnEsci = New System.Windows.Forms.ToolStripButton()
@@ -90,17 +90,17 @@ Partial Class frmMain
         '
         'FileToolStripMenuItem
         '
-        Me.FileToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuItem3, Me.mnuInsertNewSerial, Me.ToolStripMenuItem4, Me.ToolStripMenuItem5, Me.mnuFileBackupDatabase, Me.ToolStripMenuItem6, Me.EsciToolStripMenuItem})
+        Me.FileToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFileConfigurazioneIniziale, Me.mnuInsertNewSerial, Me.mnuFileConnessioneProdotti, Me.mnuFileCollegamentoProdotti, Me.mnuFileBackupDatabase, Me.mnuFileApriCartellaDatabase, Me.EsciToolStripMenuItem})
         Me.FileToolStripMenuItem.Name = "FileToolStripMenuItem"
         Me.FileToolStripMenuItem.Size = New System.Drawing.Size(44, 24)
         Me.FileToolStripMenuItem.Text = "File"
         '
-        'ToolStripMenuItem3
+        'mnuFileConfigurazioneIniziale
         '
-        Me.ToolStripMenuItem3.Image = My.Resources.Resources.Database_1_64x64
-        Me.ToolStripMenuItem3.Name = "ToolStripMenuItem3"
-        Me.ToolStripMenuItem3.Size = New System.Drawing.Size(334, 24)
-        Me.ToolStripMenuItem3.Text = "Configurazione Iniziale"
+        Me.mnuFileConfigurazioneIniziale.Image = My.Resources.Resources.Database_1_64x64
+        Me.mnuFileConfigurazioneIniziale.Name = "mnuFileConfigurazioneIniziale"
+        Me.mnuFileConfigurazioneIniziale.Size = New System.Drawing.Size(334, 24)
+        Me.mnuFileConfigurazioneIniziale.Text = "Configurazione Iniziale"
         '
         'mnuInsertNewSerial
         '
@@ -108,18 +108,18 @@ Partial Class frmMain
         Me.mnuInsertNewSerial.Size = New System.Drawing.Size(334, 24)
         Me.mnuInsertNewSerial.Text = "Inserisci nuovo seriale"
         '
-        'ToolStripMenuItem4
+        'mnuFileConnessioneProdotti
         '
-        Me.ToolStripMenuItem4.Image = My.Resources.Resources.prodottianutel
-        Me.ToolStripMenuItem4.Name = "ToolStripMenuItem4"
-        Me.ToolStripMenuItem4.Size = New System.Drawing.Size(334, 24)
-        Me.ToolStripMenuItem4.Text = "Configurazione connessione prodotti"
+        Me.mnuFileConnessioneProdotti.Image = My.Resources.Resources.prodottianutel
+        Me.mnuFileConnessioneProdotti.Name = "mnuFileConnessioneProdotti"
+        Me.mnuFileConnessioneProdotti.Size = New System.Drawing.Size(334, 24)
+        Me.mnuFileConnessioneProdotti.Text = "Configurazione connessione prodotti"
         '
-        'ToolStripMenuItem5
+        'mnuFileCollegamentoProdotti
         '
-        Me.ToolStripMenuItem5.Name = "ToolStripMenuItem5"
-        Me.ToolStripMenuItem5.Size = New System.Drawing.Size(334, 24)
-        Me.ToolStripMenuItem5.Text = "Configurazione collegamento prodotti"
+        Me.mnuFileCollegamentoProdotti.Name = "mnuFileCollegamentoProdotti"
+        Me.mnuFileCollegamentoProdotti.Size = New System.Drawing.Size(334, 24)
+        Me.mnuFileCollegamentoProdotti.Text = "Configurazione collegamento prodotti"
         '
         'mnuFileBackupDatabase
         '
@@ -127,11 +127,11 @@ Partial Class frmMain
         Me.mnuFileBackupDatabase.Size = New System.Drawing.Size(334, 24)
         Me.mnuFileBackupDatabase.Text = "Backup Database"
         '
-        'ToolStripMenuItem6
+        'mnuFileApriCartellaDatabase
         '
-        Me.ToolStripMenuItem6.Name = "ToolStripMenuItem6"
-        Me.ToolStripMenuItem6.Size = New System.Drawing.Size(334, 24)
-        Me.ToolStripMenuItem6.Text = "Apri cartella Database"
+        Me.mnuFileApriCartellaDatabase.Name = "mnuFileApriCartellaDatabase"
+        Me.mnuFileApriCartellaDatabase.Size = New System.Drawing.Size(334, 24)
+        Me.mnuFileApriCartellaDatabase.Text = "Apri cartella Database"
         '
         'EsciToolStripMenuItem
         '
@@ -195,16 +195,16 @@ Partial Class frmMain
         '
         'ToolStripMenuItem1
         '
-        Me.ToolStripMenuItem1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnManualeOperativo, Me.ToolStripMenuItem2, Me.InformazioniSulProgrammaToolStripMenuItem})
+        Me.ToolStripMenuItem1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnManualeOperativo, Me.mnuInfoVersione, Me.InformazioniSulProgrammaToolStripMenuItem})
         Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
         Me.ToolStripMenuItem1.Size = New System.Drawing.Size(28, 24)
         Me.ToolStripMenuItem1.Text = "?"
         '
-        'ToolStripMenuItem2
+        'mnuInfoVersione
         '
-        Me.ToolStripMenuItem2.Name = "ToolStripMenuItem2"
-        Me.ToolStripMenuItem2.Size = New System.Drawing.Size(267, 24)
-        Me.ToolStripMenuItem2.Text = "Info sulla versione"
+        Me.mnuInfoVersione.Name = "mnuInfoVersione"
+        Me.mnuInfoVersione.Size = New System.Drawing.Size(267, 24)
+        Me.mnuInfoVersione.Text = "Info sulla versione"
         '
         'InformazioniSulProgrammaToolStripMenuItem
         '
@@ -423,7 +423,7 @@ Partial Class frmMain
         'ctxSincronizzazione
         '
         Me.ctxSincronizzazione.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnSincronizzaDatiMetriciDocfa, Me.btnSincronizzaDatiMetriciPlanimetrie})
-        Me.ctxSincronizzazione.Name = "ctxImportazioneFile"
+        Me.ctxSincronizzazione.Name = "ctxSincronizzazione"
         Me.ctxSincronizzazione.Size = New System.Drawing.Size(238, 52)
         '
         'btnSincronizzaDatiMetriciDocfa
@@ -502,12 +502,12 @@ Partial Class frmMain
     Friend WithEvents btnControllaAggiornamenti As System.Windows.Forms.ToolStripButton
     Friend WithEvents btnRiepilogoFlussi As System.Windows.Forms.ToolStripButton
     Friend WithEvents btnEsploraDati As System.Windows.Forms.ToolStripButton
-    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuInfoVersione As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuFileBackupDatabase As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileConfigurazioneIniziale As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileConnessioneProdotti As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents bckComandi As System.ComponentModel.BackgroundWorker
-    Friend WithEvents ToolStripMenuItem5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileCollegamentoProdotti As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents btnSuggerimenti As System.Windows.Forms.ToolStripButton
     Friend WithEvents tlsiLicenza As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents lblLicenzaSelezionata As System.Windows.Forms.Label
@@ -521,7 +521,7 @@ Partial Class frmMain
     Friend WithEvents ImportaFlussiDatiMetriciTARES As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tlsmnEseguiImportDatiMetriciTares As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tlsmnImportPlanimetrie As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileApriCartellaDatabase As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuInsertNewSerial As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tmrLicenzaSottoscrizione As System.Windows.Forms.Timer
     Friend WithEvents lblSubscriptionInformation As System.Windows.Forms.Label

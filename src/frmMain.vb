@@ -48,7 +48,7 @@ Public Class frmMain
 
     Sub InizializzaInformazioniVersioneLicenzaUtente()
         lblDescrizioneLogIn.Text = "Utente attualmente connesso:" + Sicurezza.Username + " in data " + Date.Now.ToString
-        Me.Text = License.CurrentProductInfo.Name & " v. " & CStr(4) & "." & CStr(1) & " Build " & CStr(15)
+        Me.Text = License.CurrentProductInfo.Name & " v. " & RisorseGlobali.RELEASE & "." & RisorseGlobali.VERSIONE & " Build " & RisorseGlobali.BUILD
         lblInfoLicenza.Text = "Prodotto concesso in licenza all'ente: " & License.CurrentSerialInfo.Comune
         lblSubscriptionInformation.Text = If(License.CurrentSerialInfo.ExpireDate.HasValue, $"Servizio valido fino al {License.CurrentSerialInfo.ExpireDate.Value.ToShortDateString()}", String.Empty)
     End Sub
@@ -167,7 +167,7 @@ Public Class frmMain
         'Controlla aggiornamenti
         Try
             Dim aggiornamento As New Aggiornamento
-            aggiornamento.ControllaAggiornamento(15, True)
+            aggiornamento.ControllaAggiornamento(RisorseGlobali.BUILD, True)
         Catch ex As Exception
             MessageBox.Show("Impossibile controllare la presenza di aggiornamenti." & vbCrLf & "-" & ex.Message & vbCrLf & vbCrLf & "Scaricare il pacchetto 'Live update' sul sito http://www.pellazo.it", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
@@ -184,7 +184,7 @@ Public Class frmMain
         fr.ShowDialog()
     End Sub
 
-    Private Sub EsguiImportVariazioniToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EseguiImportDatiMetriciTarsu.Click
+    Private Sub EseguiImportDatiMetriciTarsu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EseguiImportDatiMetriciTarsu.Click
         Dim fimp As New frmImportDatiMetriciTarsu
         fimp.ShowDialog()
     End Sub
@@ -199,7 +199,7 @@ Public Class frmMain
         fl.ShowDialog(Me)
     End Sub
 
-    Private Sub ToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem2.Click
+    Private Sub mnuInfoVersione_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuInfoVersione.Click
         Dim finfov As New frmInfoVersione
         finfov.ShowDialog()
     End Sub
@@ -210,7 +210,7 @@ Public Class frmMain
         backup.ShowDialog()
     End Sub
 
-    Private Sub ToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem3.Click
+    Private Sub mnuFileConfigurazioneIniziale_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileConfigurazioneIniziale.Click
         Dim frmConfigureConnection As Form = New LicenseManager.frmConfigurazione(False)
         frmConfigureConnection.Icon = My.Resources.datitares
         If frmConfigureConnection.ShowDialog = DialogResult.OK Then
@@ -219,13 +219,13 @@ Public Class frmMain
         End If
     End Sub
 
-    Private Sub ToolStripMenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem4.Click
+    Private Sub mnuFileConnessioneProdotti_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileConnessioneProdotti.Click
         Dim frmConfigureConnection As Form = New LicenseManager.frmConfigureConnection
         frmConfigureConnection.Icon = My.Resources.datitares
         frmConfigureConnection.ShowDialog()
     End Sub
 
-    Private Sub ToolStripMenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem5.Click
+    Private Sub mnuFileCollegamentoProdotti_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileCollegamentoProdotti.Click
         Dim frmConfigureLink As Form = New LicenseManager.frmConfigureLink
         frmConfigureLink.Icon = My.Resources.datitares
         frmConfigureLink.ShowDialog()
@@ -324,7 +324,7 @@ Public Class frmMain
         System.Diagnostics.Process.Start("http://misanor.it/index.php?option=com_resource&view=article&article=19143&Itemid=353")
     End Sub
 
-    Private Sub ImportaFlussiDelCatastoToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ImportaFlussiDatiMetriciTarsu.Click
+    Private Sub ImportaFlussiDatiMetriciTarsu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ImportaFlussiDatiMetriciTarsu.Click
         Dim impSister As New frmImportDatiMetriciTarsu
         impSister.ShowDialog()
     End Sub
@@ -377,7 +377,7 @@ Public Class frmMain
         impTARES.ShowDialog()
     End Sub
 
-    Private Sub ToolStripMenuItem6_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem6.Click
+    Private Sub mnuFileApriCartellaDatabase_Click(sender As Object, e As EventArgs) Handles mnuFileApriCartellaDatabase.Click
         ' Opens the parent of the folder holding the database file. For example, C:\Data\Db\x.mdb
         ' opens C:\Data.
         Process.Start(IO.Directory.GetParent(IO.Path.GetDirectoryName(ProductConfiguration.Current.NomeDatabase)).FullName)
@@ -422,6 +422,6 @@ Public Class frmMain
     End Sub
 
     Private Sub btnManualeOperativo_Click(sender As Object, e As EventArgs) Handles btnManualeOperativo.Click
-        Process.Start(IO.Path.Combine(Fn.ExePath, "Documents\Manuale_operativo_LeggiDatiTARES.pdf"))
+        Process.Start(IO.Path.Combine(Fn.ExePath, RisorseGlobali.MANUALE_OPERATIVO))
     End Sub
 End Class

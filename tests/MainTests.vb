@@ -109,10 +109,10 @@ Public Class MainTests
             Dim altro As String = amb.NuovoDatabase("Altro.db")
             Rispondi(Sub()
                          Dim principale As frmMain = Accedi()
-                         principale.ToolStripMenuItem3.PerformClick()
+                         principale.mnuFileConfigurazioneIniziale.PerformClick()
                          Assert.Equal(altro, Dichiarazioni.DB.DatabaseName)
-                         principale.ToolStripMenuItem4.PerformClick()
-                         principale.ToolStripMenuItem5.PerformClick()
+                         principale.mnuFileConnessioneProdotti.PerformClick()
+                         principale.mnuFileCollegamentoProdotti.PerformClick()
                      End Sub, Annulla,
                      Sub(f)
                          f.Controls("txtNomeDatabase").Text = "Altro.db"
@@ -146,7 +146,7 @@ Public Class MainTests
                          LicenseManager.Impostazioni.Scrivi("UltimaBuild", "15")
                          principale.btnControllaAggiornamenti.PerformClick()
                          principale.InformazioniSulProgrammaToolStripMenuItem.PerformClick()
-                         principale.ToolStripMenuItem2.PerformClick()
+                         principale.mnuInfoVersione.PerformClick()
                      End Sub, Annulla, Ok, Ok, leggiVersione, leggiVersione)
             Assert.Equal({"Inserimento nuovo seriale", "È disponibile la build 16 (build in uso: 15).", "Il programma è aggiornato (build 15).", "Info su...", "Info sulla versione"}, finestre)
             Assert.Equal({"v. 4.1 Build 15", "v. 4.1 Build 15"}, versioni)
