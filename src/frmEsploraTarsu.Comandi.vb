@@ -60,7 +60,7 @@ Partial Public Class frmEsploraTarsu
 
         ' Sorting reorders the rows, so both helpers run again on the sorted grid.
         SettaPulsanteDocfa(DirectCast(sender, DataGridView))
-        SettaPulsantePlanimetire(DirectCast(sender, DataGridView))
+        SettaPulsantePlanimetrie(DirectCast(sender, DataGridView))
 
     End Sub
 
@@ -68,7 +68,7 @@ Partial Public Class frmEsploraTarsu
 
         ' Same refresh as for grdFabbricati, applied to this grid after sorting.
         SettaPulsanteDocfa(DirectCast(sender, DataGridView))
-        SettaPulsantePlanimetire(DirectCast(sender, DataGridView))
+        SettaPulsantePlanimetrie(DirectCast(sender, DataGridView))
 
     End Sub
 
@@ -84,7 +84,7 @@ Partial Public Class frmEsploraTarsu
                 ' The row is read from SelectedRows(0), not from e.RowIndex, so this relies on the
                 ' click having already selected the clicked row. Only the value "S" opens the
                 ' dialog.
-                If grdFabbricati.SelectedRows(0).Cells("IncrociaDocfa").Value.ToString() = "S" Then
+                If grdFabbricati.SelectedRows(0).Cells("IncrociaDocfa").Value.ToString() = TESTO_DOCFA_PRESENTE Then
 
                     Dim frmDocfaDettaglio As New frmDocfa()
 
@@ -112,7 +112,7 @@ Partial Public Class frmEsploraTarsu
 
             If e.ColumnIndex = grdFabbricati.Columns("IncrociaPlanimetria").Index Then
 
-                If grdFabbricati.SelectedRows(0).Cells("IncrociaPlanimetria").Value.ToString() = "S" Then
+                If grdFabbricati.SelectedRows(0).Cells("IncrociaPlanimetria").Value.ToString() = TESTO_PLANIMETRIA_PRESENTE Then
 
                     Dim frmPlanimetrieDettaglio As New frmPlanimetrie()
                     With frmPlanimetrieDettaglio
@@ -145,7 +145,7 @@ Partial Public Class frmEsploraTarsu
 
                 ' The values are read from the selected row, so the clicked row must already be
                 ' selected. Only "S" opens the dialog.
-                If grdSoggettiFabbricati.SelectedRows(0).Cells("IncrociaDocfa").Value.ToString() = "S" Then
+                If grdSoggettiFabbricati.SelectedRows(0).Cells("IncrociaDocfa").Value.ToString() = TESTO_DOCFA_PRESENTE Then
 
                     Dim frmDocfaDettaglio As New frmDocfa()
 
@@ -174,7 +174,7 @@ Partial Public Class frmEsploraTarsu
 
                 ' Only "S" in IncrociaPlanimetria opens the floor-plan dialog, filled from the
                 ' selected row.
-                If grdSoggettiFabbricati.SelectedRows(0).Cells("IncrociaPlanimetria").Value.ToString() = "S" Then
+                If grdSoggettiFabbricati.SelectedRows(0).Cells("IncrociaPlanimetria").Value.ToString() = TESTO_PLANIMETRIA_PRESENTE Then
 
                     Dim frmPlanimetrieDettaglio As New frmPlanimetrie()
                     With frmPlanimetrieDettaglio
@@ -242,11 +242,11 @@ Partial Public Class frmEsploraTarsu
 
                     objActionInClient.Comando = "Accertamento"
                     ' The Accertamento request is positional. After the command come 14 values in
-                    ' this order: "11", CF, Denominazione, a blank, Nome, then nine building
+                    ' this order: the product ID, CF, Denominazione, a blank, Nome, then nine building
                     ' values: SezUrb, Foglio, Numero, Denominatore, Sub, IndirizzoFabbricato, a
                     ' blank, Categoria and a blank. Keep the blanks, because dropping one shifts
                     ' every later value into the wrong slot.
-                    objActionInClient.Parametri.Add("11")
+                    objActionInClient.Parametri.Add(RisorseGlobali.ID_PRODOTTO)
                     objActionInClient.Parametri.Add(ctxMenuFabbricatiSoggetti.Tag.Cells("CF").Value.ToString())
                     objActionInClient.Parametri.Add(ctxMenuFabbricatiSoggetti.Tag.Cells("Denominazione").Value.ToString())
                     objActionInClient.Parametri.Add("")
@@ -313,7 +313,7 @@ Partial Public Class frmEsploraTarsu
                 Case mnuSoggettiCruscottoAccertamento.Name
 
                     objActionInClient.Comando = "Accertamento"
-                    objActionInClient.Parametri.Add("11")
+                    objActionInClient.Parametri.Add(RisorseGlobali.ID_PRODOTTO)
                     objActionInClient.Parametri.Add(ctxMenuSoggetti.Tag.Cells("CF").Value.ToString())
                     objActionInClient.Parametri.Add(ctxMenuSoggetti.Tag.Cells("Denominazione").Value.ToString())
                     objActionInClient.Parametri.Add("")
@@ -453,7 +453,7 @@ Partial Public Class frmEsploraTarsu
                 Case mnuFabbricatiSoggettiCointestatariCruscottoAccertamento.Name
 
                     objActionInClient.Comando = "Accertamento"
-                    objActionInClient.Parametri.Add("11")
+                    objActionInClient.Parametri.Add(RisorseGlobali.ID_PRODOTTO)
                     objActionInClient.Parametri.Add(ctxMenuSoggettiCointestatari.Tag.Cells("CF").Value.ToString())
                     objActionInClient.Parametri.Add(ctxMenuSoggettiCointestatari.Tag.Cells("Denominazione").Value.ToString())
                     objActionInClient.Parametri.Add("")

@@ -34,7 +34,7 @@ Partial Public Class frmEsploraTarsu
         ' The button cells are created here, before SettaGrigliaSoggettiFabbricati is called by
         ' the double-click handler to apply column styles.
         SettaPulsanteDocfa(grdSoggettiFabbricati)
-        SettaPulsantePlanimetire(grdSoggettiFabbricati)
+        SettaPulsantePlanimetrie(grdSoggettiFabbricati)
 
     End Sub
 
@@ -514,7 +514,7 @@ Partial Public Class frmEsploraTarsu
 
     Private Sub bckCercaFabbricati_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bckCercaFabbricati.DoWork
 
-        Dim tIDImport As String
+        Dim tBancaDati As String
         Dim tFlusso As String
         Dim tSezione As String
         Dim tFoglio As String
@@ -539,7 +539,7 @@ Partial Public Class frmEsploraTarsu
         ' the query below runs after it returns, in DoWork, so no control is touched there.
         Fn.EseguiThreadForm(Me, Sub()
 
-                                    tIDImport = Fn.ComboOttieniValore(cmbFiltroFabbricatiBancaDati)
+                                    tBancaDati = Fn.ComboOttieniValore(cmbFiltroFabbricatiBancaDati)
 
                                     tFlusso = txtFiltroFabbricatiFlusso.Text.Trim
                                     tSezione = txtFiltroSezione.Text.Trim
@@ -575,7 +575,7 @@ Partial Public Class frmEsploraTarsu
         Dim dTableFabbricati As DataTable = mgrEsplora.FabbricatoRicerca(tSezione, tFoglio, tNumero, tDenominatore, tSubalterno, _
                             tIndirizzo, tSuperficieDa, tSuperficieA, tCategoria, tRaggruppamento, tFlusso, _
                             lRimuoviDoppioni, lSupCatastaleVuota, iIncrociaDocfa, iIncrociaPlanimetria, _
-                            tSuperficieTaresDa, tSuperficieTaresA, lSupTaresVuota, tIDImport, tDiffMagg80Perc)
+                            tSuperficieTaresDa, tSuperficieTaresA, lSupTaresVuota, tBancaDati, tDiffMagg80Perc)
 
         e.Result = dTableFabbricati
 
@@ -596,7 +596,7 @@ Partial Public Class frmEsploraTarsu
         lblNumeroFabbricati.Text = e.Result.Rows.Count.ToString & " fabbricati visualizzati"
 
         SettaPulsanteDocfa(grdFabbricati)
-        SettaPulsantePlanimetire(grdFabbricati)
+        SettaPulsantePlanimetrie(grdFabbricati)
 
         SettaGrigliaFabbricati()
         CaricamentoNascondi()
@@ -611,7 +611,7 @@ Partial Public Class frmEsploraTarsu
 
         For Each r As DataGridViewRow In griglia.Rows
 
-            If r.Cells("IncrociaDocfa").Value = "S" Then
+            If r.Cells("IncrociaDocfa").Value = TESTO_DOCFA_PRESENTE Then
 
                 r.Cells("IncrociaDocfa") = New DataGridViewButtonCell()
                 ' Colour and font are set on the new cell after the replacement, because the
@@ -630,11 +630,11 @@ Partial Public Class frmEsploraTarsu
     ''' <summary>
     ''' Same rule as SettaPulsanteDocfa, applied to the floor-plan column.
     ''' </summary>
-    Public Sub SettaPulsantePlanimetire(ByVal griglia As DataGridView)
+    Public Sub SettaPulsantePlanimetrie(ByVal griglia As DataGridView)
 
         For Each r As DataGridViewRow In griglia.Rows
 
-            If r.Cells("IncrociaPlanimetria").Value = "S" Then
+            If r.Cells("IncrociaPlanimetria").Value = TESTO_PLANIMETRIA_PRESENTE Then
 
                 r.Cells("IncrociaPlanimetria") = New DataGridViewButtonCell()
                 Dim btC As DataGridViewButtonCell = CType(r.Cells("IncrociaPlanimetria"), DataGridViewButtonCell)
