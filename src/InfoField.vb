@@ -72,10 +72,10 @@ Public Class InfoField
                 End If
                 If txt <> "" Then
                     ' The century is fixed at 20. "240315" comes out as "15/03/2024".
-                    Dim aaaa As String = txt.Substring(2, 2)
-                    Dim mm As String = txt.Substring(4, 2)
-                    Dim gg As String = "20" & txt.Substring(0, 2)
-                    txt = mm + "/" + aaaa + "/" + gg
+                    Dim mm As String = txt.Substring(2, 2)
+                    Dim gg As String = txt.Substring(4, 2)
+                    Dim aaaa As String = "20" & txt.Substring(0, 2)
+                    txt = gg + "/" + mm + "/" + aaaa
                 End If
                 If confronto = True Then
                     Return DB.fDateCmp(txt)
@@ -87,16 +87,16 @@ Public Class InfoField
                     txt = ""
                 End If
                 If txt <> "" Then
-                    Dim mm As String = txt.Substring(0, 2)
-                    Dim dd As String = txt.Substring(2, 2)
+                    Dim gg As String = txt.Substring(0, 2)
+                    Dim mm As String = txt.Substring(2, 2)
                     Dim aaaa As String = txt.Substring(4, 4)
 
                     ' A zero in either of the first two pairs is replaced with 01, so "00002024"
                     ' gives "01/01/2024". The digit order is kept: "15032024" gives "15/03/2024".
+                    If gg = "00" Then gg = "01"
                     If mm = "00" Then mm = "01"
-                    If dd = "00" Then dd = "01"
 
-                    txt = mm + "/" + dd + "/" + aaaa
+                    txt = gg + "/" + mm + "/" + aaaa
                 End If
                 If confronto = True Then
                     Return DB.fDateCmp(txt)
@@ -198,10 +198,10 @@ Public Class InfoField
                     valore = ""
                 End If
                 If valore <> "" Then
-                    Dim aaaa As String = valore.Substring(2, 2)
-                    Dim mm As String = valore.Substring(4, 2)
-                    Dim gg As String = "20" & valore.Substring(0, 2)
-                    valore = mm + "/" + aaaa + "/" + gg
+                    Dim mm As String = valore.Substring(2, 2)
+                    Dim gg As String = valore.Substring(4, 2)
+                    Dim aaaa As String = "20" & valore.Substring(0, 2)
+                    valore = gg + "/" + mm + "/" + aaaa
                 End If
                 If confronto = True Then
                     Return DB.fDateCmp(valore)
@@ -229,14 +229,14 @@ Public Class InfoField
                     valore = ""
                 End If
                 If valore <> "" Then
-                    Dim mm As String = valore.Substring(0, 2)
-                    Dim dd As String = valore.Substring(2, 2)
+                    Dim gg As String = valore.Substring(0, 2)
+                    Dim mm As String = valore.Substring(2, 2)
                     Dim aaaa As String = valore.Substring(4, 4)
 
+                    If gg = "00" Then gg = "01"
                     If mm = "00" Then mm = "01"
-                    If dd = "00" Then dd = "01"
 
-                    valore = mm + "/" + dd + "/" + aaaa
+                    valore = gg + "/" + mm + "/" + aaaa
                 End If
                 If confronto = True Then
                     Return DB.fDateCmp(valore)
@@ -331,10 +331,10 @@ Public Class InfoField
                     txt = ""
                 End If
                 If txt <> "" Then
-                    Dim aaaa As String = txt.Substring(2, 2)
-                    Dim mm As String = txt.Substring(4, 2)
-                    Dim gg As String = "20" & txt.Substring(0, 2)
-                    txt = mm + "/" + aaaa + "/" + gg
+                    Dim mm As String = txt.Substring(2, 2)
+                    Dim gg As String = txt.Substring(4, 2)
+                    Dim aaaa As String = "20" & txt.Substring(0, 2)
+                    txt = gg + "/" + mm + "/" + aaaa
                 End If
                 If confronto = True Then
                     Return DB.fDateCmp(txt)
@@ -346,14 +346,14 @@ Public Class InfoField
                     txt = ""
                 End If
                 If txt <> "" Then
-                    Dim mm As String = txt.Substring(0, 2)
-                    Dim dd As String = txt.Substring(2, 2)
+                    Dim gg As String = txt.Substring(0, 2)
+                    Dim mm As String = txt.Substring(2, 2)
                     Dim aaaa As String = txt.Substring(4, 4)
 
+                    If gg = "00" Then gg = "01"
                     If mm = "00" Then mm = "01"
-                    If dd = "00" Then dd = "01"
 
-                    txt = mm + "/" + dd + "/" + aaaa
+                    txt = gg + "/" + mm + "/" + aaaa
                 End If
                 If confronto = True Then
                     Return DB.fDateCmp(txt)
