@@ -110,10 +110,10 @@ Public Class Planimetrie
 
         'apro il file
         '(controllo versione win)
-        Dim System As OperatingSystem = Environment.OSVersion
+        Dim sistemaOperativo As OperatingSystem = Environment.OSVersion
         ' Major below 5, or exactly 5.0, is Windows 2000 or earlier, which has no shimgvw.dll
         ' viewer, so the file opens with its associated program.
-        If System.Version.Major < 5 Or (System.Version.Major = 5 And System.Version.Minor = 0) Then
+        If sistemaOperativo.Version.Major < 5 Or (sistemaOperativo.Version.Major = 5 And sistemaOperativo.Version.Minor = 0) Then
             'version win precedente a xp
             Process.Start(pathFile)
             Return

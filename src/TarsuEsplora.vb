@@ -952,13 +952,13 @@ Public Class TarsuEsplora
         Dim sSQL As String
         Dim tbl As New DataTable
 
-        Dim campoCatastiale As String
+        Dim campoCatastale As String
         Dim sommaAmbienti As String
-        Dim formulaSupMAgg80Perc As Object
+        Dim formulaSupMagg80Perc As String
         Dim campoSupMagg80Perc As String
         Dim campoVal80Perc As String
 
-        campoCatastiale = "Uiu.Superficie"
+        campoCatastale = "Uiu.Superficie"
         ' Ambienti A, B, C and H make up the area sum used by both 80% columns, and it is
         ' returned as TotAmb. Changing this list changes SupMagg80, Val80Perc and TotAmb
         ' together.
@@ -968,14 +968,14 @@ Public Class TarsuEsplora
         ' 'S'; Superficie 70 gives 70 and 'N'. The sum goes through DB.ValueIfValue with "0"
         ' and "0.1" before it is used as the divisor. The flag is '' when Superficie is NULL
         ' or the ratio is NULL.
-        formulaSupMAgg80Perc = "(" & campoCatastiale & "/" & DB.ValueIfValue(sommaAmbienti, "0", "0.1") & "*100)"
+        formulaSupMagg80Perc = "(" & campoCatastale & "/" & DB.ValueIfValue(sommaAmbienti, "0", "0.1") & "*100)"
 
         'CAMPO COI DATI DELL'IMMOBILE CON SUPERFICIE CATASTALE SUPERIORE AL CORRISPONDENTE AMBIENTE CON SUPERFICIE
         'NON NULLA DI ALMENO 80%
         campoSupMagg80Perc = DB.IIf(
-            campoCatastiale & " IS NOT NULL AND " & formulaSupMAgg80Perc & " IS NOT NULL",
+            campoCatastale & " IS NOT NULL AND " & formulaSupMagg80Perc & " IS NOT NULL",
             DB.IIf(
-                formulaSupMAgg80Perc & ">80",
+                formulaSupMagg80Perc & ">80",
                 "'S'", "'N'"),
             "''")
 
@@ -993,7 +993,7 @@ Public Class TarsuEsplora
         "IIf(IsNumeric(Identificativo.Numero),CLng(Identificativo.Numero),Identificativo.Numero) AS Numero, " &
         "IIf(Identificativo.Denominatore=0,'',IIf(IsNumeric(Identificativo.Denominatore),CLng(Identificativo.Denominatore),Identificativo.Denominatore)) AS Denominatore, " &
         "IIf(IsNumeric(Identificativo.Sub),CLng(Identificativo.Sub),Identificativo.Sub) AS Sub, " &
-        "Identificativo.IDImport ," & campoSupMagg80Perc & " AS SupMagg80 ," & campoVal80Perc & " AS Val80Perc ," & campoCatastiale & ",DatiNuovi.SuperficieTotale," & sommaAmbienti & " AS TotAmb," &
+        "Identificativo.IDImport ," & campoSupMagg80Perc & " AS SupMagg80 ," & campoVal80Perc & " AS Val80Perc ," & campoCatastale & ",DatiNuovi.SuperficieTotale," & sommaAmbienti & " AS TotAmb," &
         "(SELECT SUM(SuperficieA) FROM DatiMetrici WHERE DatiMetrici.Uiu_id=Uiu.Uiu_Id AND Ambiente='A') AS TotA," &
         "(SELECT SUM(SuperficieA) FROM DatiMetrici WHERE DatiMetrici.Uiu_id=Uiu.Uiu_Id AND Ambiente='B') AS TotB," &
         "(SELECT SUM(SuperficieA) FROM DatiMetrici WHERE DatiMetrici.Uiu_id=Uiu.Uiu_Id AND Ambiente='C') AS TotC," &

@@ -178,8 +178,7 @@ Public Class frmImportDatiMetriciTares
     Private Sub bwkImport_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bwkImport.DoWork
         ' e.Argument is an Object and is iterated through late binding, so it must stay a list of
         ' InformazioniFlusso.
-        For Each itemro As Object In e.Argument
-            Dim itemFile As InformazioniFlusso = itemro
+        For Each itemFile As InformazioniFlusso In e.Argument
             ' The Try is per file, so one failing file is marked with status 2 and the loop goes
             ' on to the next file.
             Try

@@ -8,7 +8,7 @@ Public Class frmPlanimetrie
     ''' The search reads the four identifier labels, so callers must set them before showing the
     ''' form.
     ''' </summary>
-    Private Sub frmDocfa_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+    Private Sub frmPlanimetrie_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
         RicercaPlanimetrie()
     End Sub
 #End Region

@@ -4,7 +4,7 @@
 ''' </summary>
 Public Class frmPlanimetrieImport
     Private importInCorso As Boolean = False
-    Private myImmobFantasma As New Planimetrie()
+    Private importPlanimetrie As New Planimetrie()
     Private agg As New AggiornaImportatoDelegato(AddressOf AggiornaImportato)
 
     Public Sub New()
@@ -28,7 +28,7 @@ Public Class frmPlanimetrieImport
             For Each fileName As String In fileNames
                 'controllo se già presente in lista
                 If Not ControllaSeFilePresente(fileName) Then
-                    Dim statoControllo As Planimetrie.StatoControllo = myImmobFantasma.ControllaFile(idImportEsistente, fileName, path)
+                    Dim statoControllo As Planimetrie.StatoControllo = importPlanimetrie.ControllaFile(idImportEsistente, fileName, path)
                     Select Case statoControllo
                         Case Planimetrie.StatoControllo.Importato
                             Dim lstItem As ListViewItem = lstFileImport.Items.Add(New ListViewItem(New String() {fileName, path, "File già importato, impossibile importare", idImportEsistente}))
@@ -205,15 +205,14 @@ Public Class frmPlanimetrieImport
         End If
     End Sub
     Private Sub bwkImport_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bwkImport.DoWork
-        For Each inf As InformazioniFlusso In e.Argument
-            Dim info As InformazioniFlusso = inf
+        For Each info As InformazioniFlusso In e.Argument
             Try
                 If info.IDImport = "" Then
                     'se non c'è l'ID, si tratta di una riga da cui è possibile estrarre dati e quindi è un record che origina un flusso in import
                     AggiornaImportato(info.Path, info.NomeFile, -1, "Import in corso...")
-                    RemoveHandler myImmobFantasma.MessaggioImport, AddressOf Import_MessaggioImport
-                    AddHandler myImmobFantasma.MessaggioImport, AddressOf Import_MessaggioImport
-                    myImmobFantasma.EseguiImport(info.Path, info.NomeFile)
+                    RemoveHandler importPlanimetrie.MessaggioImport, AddressOf Import_MessaggioImport
+                    AddHandler importPlanimetrie.MessaggioImport, AddressOf Import_MessaggioImport
+                    importPlanimetrie.EseguiImport(info.Path, info.NomeFile)
                     AggiornaImportato(info.Path, info.NomeFile, 0, "")
                 End If
             Catch ex As Exception

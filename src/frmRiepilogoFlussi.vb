@@ -79,7 +79,7 @@ Public Class frmRiepilogoFlussi
 
         If grdTracciatoFlussiPlanimetrie.SelectedRows.Count > 0 AndAlso MessageBox.Show("Eliminare il flusso/i selezionati?", "Attenzione", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
             For Each row As DataGridViewRow In grdTracciatoFlussiPlanimetrie.SelectedRows
-                Planimetrie.EliminaFlusso(CStr(row.Cells("IDImport").Value.ToString()))
+                Planimetrie.EliminaFlusso(row.Cells("IDImport").Value.ToString())
             Next
 
             CaricaRiepilogo()
