@@ -109,7 +109,6 @@ Public Class Fn
     'funzione che aggiorna tutte le righe di una datatable in base al contenuto
     'di una colonna
     Public Shared Sub DatatableAggiornaColonne(ByRef tbl As DataTable, colonna As String, valore As String, nuovacolonna As String, nuovovalore As String)
-        Dim elimina As New List(Of Integer)
 
         For i = 0 To tbl.Rows.Count - 1
             If tbl.Rows(i).Item(colonna).ToString.ToUpper = valore.ToUpper Then
@@ -224,12 +223,12 @@ Public Class Fn
             ' Columns already in the grid are kept, and only missing ones are added as read-only
             ' text columns.
             If griglia.Columns(col.ColumnName) Is Nothing Then 'aggiunge una colonna se non esiste
-                Dim grd As New DataGridViewColumn
-                grd.CellTemplate = New DataGridViewTextBoxCell
-                grd.Name = col.ColumnName
-                grd.HeaderText = col.ColumnName
-                grd.ReadOnly = True
-                griglia.Columns.Add(grd)
+                Dim nuovaColonna As New DataGridViewColumn
+                nuovaColonna.CellTemplate = New DataGridViewTextBoxCell
+                nuovaColonna.Name = col.ColumnName
+                nuovaColonna.HeaderText = col.ColumnName
+                nuovaColonna.ReadOnly = True
+                griglia.Columns.Add(nuovaColonna)
 
             End If
         Next

@@ -58,11 +58,11 @@ Public Class TaresImport
         Dim sql As String
         Dim IDImport As String = Dichiarazioni.DB.ProssimoID("IDImport", "DatiRichiesta")
 
-        Dim coneth As Odbc.OdbcConnection
-        coneth = New Odbc.OdbcConnection(Dichiarazioni.DB.ConnectionString)
-        coneth.Open()
+        Dim connessione As Odbc.OdbcConnection
+        connessione = New Odbc.OdbcConnection(Dichiarazioni.DB.ConnectionString)
+        connessione.Open()
         Dim cmd As New Odbc.OdbcCommand
-        cmd.Connection = coneth
+        cmd.Connection = connessione
 
         Dim DtRw As DataRow
         Dim Dtcl As DataColumn
@@ -130,7 +130,7 @@ Public Class TaresImport
                 Try
                     cmd.ExecuteNonQuery()
                 Catch ex As Exception
-                    coneth.Close()
+                    connessione.Close()
                     Throw ex
                 End Try
 
@@ -146,7 +146,7 @@ Public Class TaresImport
 
         cmd.CommandText = "UPDATE DatiRichiesta SET fIDTipoImport=2 WHERE IDImport=" & Dichiarazioni.DB.fNum(IDImport)
         cmd.ExecuteNonQuery()
-        coneth.Close()
+        connessione.Close()
 
     End Sub
 End Class

@@ -89,29 +89,29 @@ Public Class TarsuImport
 
             For Each dr As DataRow In dt.Rows
                 Campi = ""
-                For Each Ds As DataColumn In dt.Columns
-                    If Ds.ColumnName.EndsWith("_Id") Then
-                        Campi &= "," & DB.fStr(nuovoIDImport & "-" & dr(Ds.ColumnName).ToString)
+                For Each dc As DataColumn In dt.Columns
+                    If dc.ColumnName.EndsWith("_Id") Then
+                        Campi &= "," & DB.fStr(nuovoIDImport & "-" & dr(dc.ColumnName).ToString)
                     Else
-                        If Ds.DataType.ToString = "System.Boolean" Then
-                            Campi &= "," & DB.fBool(dr(Ds.ColumnName).ToString)
-                        ElseIf Ds.DataType.ToString = "System.Int32" Then
-                            Campi &= "," & DB.fNum(dr(Ds.ColumnName).ToString)
-                        ElseIf Ds.DataType.ToString = "System.String" Then
-                            Campi &= "," & DB.fStr(dr(Ds.ColumnName).ToString)
-                        ElseIf Ds.DataType.ToString = "System.DateTime" Then
-                            Campi &= "," & DB.fDate(dr(Ds.ColumnName).ToString)
-                        ElseIf Ds.DataType.ToString = "System.UInt64" Then
-                            Campi &= "," & DB.fNum(dr(Ds.ColumnName).ToString)
-                        ElseIf Ds.DataType.ToString = "System.Char" Then
-                            Campi &= "," & DB.fStr(dr(Ds.ColumnName).ToString)
-                        ElseIf Ds.DataType.ToString = "System.Int64" Then
-                            Campi &= "," & DB.fNum(dr(Ds.ColumnName).ToString)
-                        ElseIf Ds.DataType.ToString = "System.Decimal" Then
-                            Campi &= "," & DB.fDbl(dr(Ds.ColumnName).ToString)
+                        If dc.DataType.ToString = "System.Boolean" Then
+                            Campi &= "," & DB.fBool(dr(dc.ColumnName).ToString)
+                        ElseIf dc.DataType.ToString = "System.Int32" Then
+                            Campi &= "," & DB.fNum(dr(dc.ColumnName).ToString)
+                        ElseIf dc.DataType.ToString = "System.String" Then
+                            Campi &= "," & DB.fStr(dr(dc.ColumnName).ToString)
+                        ElseIf dc.DataType.ToString = "System.DateTime" Then
+                            Campi &= "," & DB.fDate(dr(dc.ColumnName).ToString)
+                        ElseIf dc.DataType.ToString = "System.UInt64" Then
+                            Campi &= "," & DB.fNum(dr(dc.ColumnName).ToString)
+                        ElseIf dc.DataType.ToString = "System.Char" Then
+                            Campi &= "," & DB.fStr(dr(dc.ColumnName).ToString)
+                        ElseIf dc.DataType.ToString = "System.Int64" Then
+                            Campi &= "," & DB.fNum(dr(dc.ColumnName).ToString)
+                        ElseIf dc.DataType.ToString = "System.Decimal" Then
+                            Campi &= "," & DB.fDbl(dr(dc.ColumnName).ToString)
 
                         Else
-                            MessageBox.Show(Ds.DataType.ToString)
+                            MessageBox.Show(dc.DataType.ToString)
                         End If
 
 

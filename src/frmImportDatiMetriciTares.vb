@@ -210,7 +210,7 @@ Public Class frmImportDatiMetriciTares
         Me.Close()
     End Sub
 
-    Private Sub frmImport_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmImportDatiMetriciTares_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If importInCorso Then
             e.Cancel = True
         End If

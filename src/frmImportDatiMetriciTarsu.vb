@@ -242,7 +242,7 @@ Public Class frmImportDatiMetriciTarsu
         Me.Close()
     End Sub
 
-    Private Sub frmImport_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmImportDatiMetriciTarsu_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If importInCorso Then
             e.Cancel = True
         End If

@@ -246,12 +246,12 @@ Public Class frmPlanimetrieImport
     ''' <summary>
     ''' Any close, including the title-bar button, is refused while the import runs.
     ''' </summary>
-    Private Sub frmImport_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmPlanimetrieImport_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If importInCorso Then
             e.Cancel = True
         End If
     End Sub
 
-    Private Sub frmImport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmPlanimetrieImport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
     End Sub
 End Class

@@ -34,7 +34,7 @@ Partial Class frmRiepilogoFlussi
         Me.GroupBox4 = New System.Windows.Forms.GroupBox()
         Me.Label6 = New System.Windows.Forms.Label()
         Me.grdTracciatoFlussiPlanimetrie = New System.Windows.Forms.DataGridView()
-        Me.lblTracciatoPlanimetriNumeroFlussi = New System.Windows.Forms.Label()
+        Me.lblTracciatoPlanimetrieNumeroFlussi = New System.Windows.Forms.Label()
         Me.btnTracciatoPlanimetrieElimina = New System.Windows.Forms.Button()
         Me.Label9 = New System.Windows.Forms.Label()
         CType(Me.grdRiepilogoFlussiDatiMetriciTarsu, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -138,7 +138,7 @@ Partial Class frmRiepilogoFlussi
         '
         Me.GroupBox4.Controls.Add(Me.Label6)
         Me.GroupBox4.Controls.Add(Me.grdTracciatoFlussiPlanimetrie)
-        Me.GroupBox4.Controls.Add(Me.lblTracciatoPlanimetriNumeroFlussi)
+        Me.GroupBox4.Controls.Add(Me.lblTracciatoPlanimetrieNumeroFlussi)
         Me.GroupBox4.Controls.Add(Me.btnTracciatoPlanimetrieElimina)
         Me.GroupBox4.Controls.Add(Me.Label9)
         Me.GroupBox4.Location = New System.Drawing.Point(10, 294)
@@ -177,17 +177,17 @@ Partial Class frmRiepilogoFlussi
         Me.grdTracciatoFlussiPlanimetrie.Size = New System.Drawing.Size(846, 104)
         Me.grdTracciatoFlussiPlanimetrie.TabIndex = 6
         '
-        'lblTracciatoPlanimetriNumeroFlussi
+        'lblTracciatoPlanimetrieNumeroFlussi
         '
-        Me.lblTracciatoPlanimetriNumeroFlussi.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.lblTracciatoPlanimetriNumeroFlussi.AutoSize = True
-        Me.lblTracciatoPlanimetriNumeroFlussi.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lblTracciatoPlanimetriNumeroFlussi.ForeColor = System.Drawing.Color.MidnightBlue
-        Me.lblTracciatoPlanimetriNumeroFlussi.Location = New System.Drawing.Point(818, 130)
-        Me.lblTracciatoPlanimetriNumeroFlussi.Name = "lblTracciatoPlanimetriNumeroFlussi"
-        Me.lblTracciatoPlanimetriNumeroFlussi.Size = New System.Drawing.Size(16, 14)
-        Me.lblTracciatoPlanimetriNumeroFlussi.TabIndex = 10
-        Me.lblTracciatoPlanimetriNumeroFlussi.Text = "0"
+        Me.lblTracciatoPlanimetrieNumeroFlussi.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.lblTracciatoPlanimetrieNumeroFlussi.AutoSize = True
+        Me.lblTracciatoPlanimetrieNumeroFlussi.Font = New System.Drawing.Font("Verdana", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblTracciatoPlanimetrieNumeroFlussi.ForeColor = System.Drawing.Color.MidnightBlue
+        Me.lblTracciatoPlanimetrieNumeroFlussi.Location = New System.Drawing.Point(818, 130)
+        Me.lblTracciatoPlanimetrieNumeroFlussi.Name = "lblTracciatoPlanimetrieNumeroFlussi"
+        Me.lblTracciatoPlanimetrieNumeroFlussi.Size = New System.Drawing.Size(16, 14)
+        Me.lblTracciatoPlanimetrieNumeroFlussi.TabIndex = 10
+        Me.lblTracciatoPlanimetrieNumeroFlussi.Text = "0"
         '
         'btnTracciatoPlanimetrieElimina
         '
@@ -247,7 +247,7 @@ Partial Class frmRiepilogoFlussi
     Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
     Friend WithEvents Label6 As System.Windows.Forms.Label
     Friend WithEvents grdTracciatoFlussiPlanimetrie As System.Windows.Forms.DataGridView
-    Friend WithEvents lblTracciatoPlanimetriNumeroFlussi As System.Windows.Forms.Label
+    Friend WithEvents lblTracciatoPlanimetrieNumeroFlussi As System.Windows.Forms.Label
     Friend WithEvents btnTracciatoPlanimetrieElimina As System.Windows.Forms.Button
     Friend WithEvents Label9 As System.Windows.Forms.Label
 End Class

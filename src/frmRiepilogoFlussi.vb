@@ -14,7 +14,7 @@ Public Class frmRiepilogoFlussi
         ' The field list must keep IDImport, DataImportazione and NumeroRighe, because
         ' SettaGrigliaFlussi looks those columns up by name.
         Fn.GrigliaRiempi(Me.grdTracciatoFlussiPlanimetrie, Planimetrie.RicercaRiepilogoFlussi("IDImport,DataImportazione,NumeroRighe", "DataImportazione"))
-        lblTracciatoPlanimetriNumeroFlussi.Text = grdTracciatoFlussiPlanimetrie.Rows.Count.ToString()
+        lblTracciatoPlanimetrieNumeroFlussi.Text = grdTracciatoFlussiPlanimetrie.Rows.Count.ToString()
 
         ' Must run after both grids are filled, because columns are addressed by name and a
         ' missing one throws.

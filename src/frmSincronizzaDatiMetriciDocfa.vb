@@ -23,7 +23,7 @@ Public Class frmSincronizzaDatiMetriciDocfa
 #End Region
 
 #Region " Impedisce la chiusura del form quando lavora il BgWorker "
-  Private Sub frmSincronizzaIncroci_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+  Private Sub frmSincronizzaDatiMetriciDocfa_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
     If bckSincronizzaCatastoGestionale.IsBusy Then
       MessageBox.Show("E' in corso la procedura di sincronizzazione." & vbCrLf & "Fare click sul pulsante ANNULLA per terminare", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
       e.Cancel = True
@@ -116,7 +116,7 @@ Public Class frmSincronizzaDatiMetriciDocfa
 #End Region
 
 #Region " Load "
-  Private Sub frmSincronizzaIncroci_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+  Private Sub frmSincronizzaDatiMetriciDocfa_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
     annullaOperazione = False
     pausaOperazione = False
     ' The work starts as soon as the form loads. Both flags are cleared first so an earlier cancel

@@ -19,7 +19,7 @@ Public Class frmSincronizzaDatiMetriciPlanimetrie
         pausaOperazione = False
     End Sub
 
-    Private Sub frmSincronizzaIncroci_FormClosing(sender As System.Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmSincronizzaDatiMetriciPlanimetrie_FormClosing(sender As System.Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If bckSincronizzaCatastoGestionale.IsBusy Then
             MessageBox.Show("E' in corso la procedura di sincronizzazione." + vbCrLf + "Fare click sul pulsante ANNULLA per terminare", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             e.Cancel = True
@@ -115,7 +115,7 @@ Public Class frmSincronizzaDatiMetriciPlanimetrie
         Me.Close()
     End Sub
 
-    Private Sub frmSincronizzaIncroci_Load(sender As Object, e As System.EventArgs) Handles Me.Load
+    Private Sub frmSincronizzaDatiMetriciPlanimetrie_Load(sender As Object, e As System.EventArgs) Handles Me.Load
         annullaOperazione = False
         pausaOperazione = False
 
